@@ -20,7 +20,6 @@ Partial Friend Class frmMain
     Public WithEvents Btn_Cmd_Test As System.Windows.Forms.Button
     Public WithEvents Btn_Drum_Test As System.Windows.Forms.Button
 
-    Private Declare Function timeBeginPeriod Lib "winmm.dll" (ByVal uPeriod As Integer) As Integer
 
     Private Sub ResetMidiPlaybackTiming()
         ' Asks Windows for 1 ms timer resolution so that Thread.Sleep(1) sleeps close to 1 ms.

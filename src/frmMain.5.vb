@@ -204,6 +204,11 @@ Partial Friend Class frmMain
         B4 = Ibytes(3)
     End Sub
 
+    ' Powers of two that Timer1_Tick divides by to take the bytes out of a packed MIDI word.
+    Const I2Power0 As Integer = 1
+    Const I2Power8 As Integer = 256
+    Const I2Power16 As Integer = 65536
+
     ''' <summary>
     ''' Drains the input ring from LastCount up to InCount on the UI thread, logging messages,
     ''' tracking model and registration, and appending to the recording arrays.
