@@ -1,0 +1,167 @@
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs test code on one thread, as the program runs: My.Forms default instances belong to the
+''' thread that made them. The program is started once, the way its Main starts it.
+''' </summary>
+Friend Module Ui
+    Private ReadOnly Jobs As New BlockingCollection(Of Action)
+    Private UiThread As Thread
+    Private Started As Boolean
+
+    Sub Run(body As Action)
+        SyncLock Jobs
+            If UiThread Is Nothing Then
+                UiThread = New Thread(Sub()
+                                          For Each job In Jobs.GetConsumingEnumerable()
+                                              job()
+                                          Next
+                                      End Sub)
+                UiThread.SetApartmentState(ApartmentState.STA)
+                UiThread.IsBackground = True
+                UiThread.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            Jobs.Add(Sub()
+                         Try
+                             If Not Started Then
+                                 Started = True
+                                 Organ.Init()
+                                 Global.VelvaTro.My.MyProject.Forms.Midi_Startup.Show()
+                             End If
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure.ToString())
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds, within a generous bound.</summary>
+    Sub WaitFor(cond As Func(Of Boolean), what As String, Optional seconds As Integer = 30)
+        Dim sw = Stopwatch.StartNew()
+        Do Until cond()
+            If sw.Elapsed.TotalSeconds > seconds Then Throw New TimeoutException("waiting for " & what)
+            Application.DoEvents()
+            Thread.Sleep(2)
+        Loop
+    End Sub
+
+    ''' <summary>Pumps messages for a while, so that timers run.</summary>
+    Sub Pump(ms As Integer)
+        Dim sw = Stopwatch.StartNew()
+        Do While sw.ElapsedMilliseconds < ms
+            Application.DoEvents()
+            Thread.Sleep(2)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Answers each modal dialog that opens while it runs: a timer finds it in
+    ''' Application.OpenForms and hands it to the answer, which fills it and clicks its button.
+    ''' </summary>
+    Function Answer(answerIt As Action(Of Form)) As IDisposable
+        Dim seen As New HashSet(Of Form)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then answerIt(f)
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>The text a message box shows.</summary>
+    Function MessageOf(box As Form) As String
+        Dim field = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Return If(field Is Nothing, box.Text, CStr(field.GetValue(box)))
+    End Function
+
+    ''' <summary>Clicks the button of a dialog whose text is one of the given ones.</summary>
+    Sub ClickButton(dialog As Form, ParamArray texts As String())
+        For Each b In All(Of Button)(dialog)
+            If texts.Contains(b.Text.Replace("&", "")) Then b.PerformClick() : Return
+        Next
+        Throw New InvalidOperationException("no such button in " & dialog.GetType().Name)
+    End Sub
+
+    Function All(Of T As Control)(parent As Control) As List(Of T)
+        Dim found As New List(Of T)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T Then found.Add(DirectCast(c, T))
+            found.AddRange(All(Of T)(c))
+        Next
+        Return found
+    End Function
+End Module
+
+''' <summary>
+''' The organ's side of the MIDI stand-in: writes what the organ says into MIDI_STUB_IN, reads
+''' what the program sent from MIDI_STUB_OUT, sends the MIDI clock and answers the model request.
+''' </summary>
+Friend Module Organ
+    Public ReadOnly InFile As String = Path.Combine(Path.GetTempPath(), "velvatro-test-" & Process.GetCurrentProcess().Id & ".in")
+    Public ReadOnly OutFile As String = Path.ChangeExtension(InFile, ".out")
+    Public AnswerModel As Boolean = True
+    Public Clock As Boolean = True
+    Private Mark As Long
+
+    Sub Init()
+        File.WriteAllText(InFile, "")
+        File.WriteAllText(OutFile, "")
+        Environment.SetEnvironmentVariable("MIDI_STUB_IN", InFile)
+        Environment.SetEnvironmentVariable("MIDI_STUB_OUT", OutFile)
+        Dim t As New Thread(AddressOf Play) With {.IsBackground = True}
+        t.Start()
+    End Sub
+
+    Private Sub Play()
+        Dim answered As Long = 0
+        Do
+            Thread.Sleep(20)
+            Dim all = ReadOut(0)
+            Dim requests = all.LongCount(Function(l) l = "F0 43 70 70 30 F7")
+            If requests > answered Then
+                If AnswerModel Then Send("F0 43 70 19 00 F7")
+                answered = requests
+            End If
+            If Clock Then Send("F8")
+        Loop
+    End Sub
+
+    Sub Send(ParamArray lines As String())
+        SyncLock InFile
+            File.AppendAllText(InFile, String.Join(vbLf, lines) & vbLf)
+        End SyncLock
+    End Sub
+
+    ''' <summary>Forgets what was sent so far.</summary>
+    Sub Forget()
+        Mark = New FileInfo(OutFile).Length
+    End Sub
+
+    ''' <summary>What the program sent since the last Forget.</summary>
+    Function Sent() As List(Of String)
+        Return ReadOut(Mark)
+    End Function
+
+    Private Function ReadOut(from As Long) As List(Of String)
+        Using f As New FileStream(OutFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            f.Seek(from, SeekOrigin.Begin)
+            Dim text = New StreamReader(f).ReadToEnd()
+            Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).ToList()
+        End Using
+    End Function
+End Module
