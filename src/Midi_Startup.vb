@@ -207,6 +207,10 @@ Public Class Midi_Startup
         Me.Hide()
     End Sub
 
+    Private Sub Btn_Change_MIDI_Default_Device_Click(sender As Object, e As EventArgs) Handles Btn_Change_MIDI_Default_Device.Click
+        frmMain.Btn_Change_MIDI_Default_Device_Click(sender, e)
+    End Sub
+
     Private Sub Timer_Save_Timeout_Tick(sender As Object, e As System.EventArgs) Handles Timer_Save_Timeout.Tick
         millisec = millisec + 1
         ' Each tick adds one, and the wait loops here stop at 30 ticks. The 1 ms interval is only

@@ -353,7 +353,7 @@ Partial Class frmMain
     End Sub
 
 
-    Private Sub Btn_Change_MIDI_Default_Device_Click(sender As System.Object, e As System.EventArgs)
+    Friend Sub Btn_Change_MIDI_Default_Device_Click(sender As System.Object, e As System.EventArgs)
         'This opens an input dialog and asks to enter a MIDI Default device.
         'Once OK is clicked, it changes to the MIDI Start UP frame real time labels to show the new default MIDI
         'only if Cancel is clicked, does it exit the module.
@@ -366,6 +366,8 @@ Partial Class frmMain
         Else
             Midi_Startup.Lbl_Default_MIDI.Text = str
             My.Settings.Default_MIDI = str
+            ' Saved now: the program ends with End, which saves no settings.
+            My.Settings.Save()
         End If
     End Sub
 

@@ -22,6 +22,7 @@ Public Class StartupTests
                    Dim s = MyProject.Forms.Midi_Startup
                    s.Show()
                    Organ.AnswerModel = False
+                   Ui.Pump(1000) ' answers to earlier requests arrive first
                    s.Lbl_Electone_Model.Text = ""
                    Dim said As New List(Of String)
                    Using Ui.Answer(Sub(box)
