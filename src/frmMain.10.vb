@@ -668,6 +668,7 @@ Partial Friend Class frmMain
         Lbl_Master_Volume.Text = Int(CStr((IntValue * 100) / 127))
 
         MsgString = "F0 43 70 70 40 4F " & HexValue & "F7"
+        Send_Long_Midi_Msg(MsgString)
 
     End Sub
 

@@ -451,12 +451,12 @@ ReLoad_Music:
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The default handler for the link is tried first. If Process.Start fails, the link is
-        ' passed to iexplore.exe instead.
+        ' passed to the desktop's opener instead: iexplore.exe on Windows, xdg-open elsewhere.
         Dim goURL As New ProcessStartInfo("http://www.organ-tools.example/hs8/index.html")
         Try
             Process.Start(goURL)
         Catch ex As Exception
-            Process.Start("iexplore.exe", goURL.FileName)
+            Process.Start(If(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "iexplore.exe"), goURL.FileName)
         End Try
 
     End Sub

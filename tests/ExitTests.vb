@@ -29,8 +29,7 @@ Public Class ExitTests
         organ.EnvironmentVariables("MIDI_STUB_OUT") = outFile
         Using organSide = Process.Start(organ), program = Process.Start(start)
             Try
-                Dim search = Process.Start(New ProcessStartInfo("xdotool", "search --sync --onlyvisible --name ""HSx Midi - by Alex Keys""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-                Dim window = search.StandardOutput.ReadLine()
+                Dim window = Find("HSx Midi - by Alex Keys")
                 Thread.Sleep(2000) ' the start screen finishes its checks
                 act(window)
                 Assert.True(program.WaitForExit(60000), "the program ends")
@@ -41,6 +40,12 @@ Public Class ExitTests
             End Try
         End Using
         Return File.ReadAllLines(outFile)
+    End Function
+
+    ''' <summary>Waits for a visible window whose title holds the text, and gives its id.</summary>
+    Private Shared Function Find(title As String) As String
+        Dim search = Process.Start(New ProcessStartInfo("xdotool", "search --sync --onlyvisible --name """ & title & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Return search.StandardOutput.ReadLine()
     End Function
 
     Private Shared Sub Xdotool(args As String)
@@ -58,6 +63,20 @@ Public Class ExitTests
         Assert.Equal(notesOff, sent.Skip(sent.Length - 5))
         sent = RunProgram(AddressOf CloseWindow)
         Assert.Equal(notesOff, sent.Skip(sent.Length - 5))
+    End Sub
+
+    <Fact>
+    Sub MainScreenExitAsksThenSilencesTheOrganAndEndsTheProgram()
+        Dim sent = RunProgram(Sub(w)
+                                  Xdotool("mousemove --window " & w & " 330 125 click 1") ' the Ready button
+                                  Dim main = Find("HSx Midi - by Pat Doe")
+                                  Thread.Sleep(1000)
+                                  Xdotool("mousemove --window " & main & " 20 12 click 1") ' File
+                                  Thread.Sleep(1000)
+                                  Xdotool("mousemove --window " & main & " 40 35 click 1") ' Exit
+                                  Xdotool("windowfocus " & Find("Closing Application") & " key Return") ' Yes
+                              End Sub)
+        Assert.Equal({"B1 7B 00", "B2 7B 00", "B3 7B 00", "BF 7B 00", "FC"}, sent.Skip(sent.Length - 5))
     End Sub
 
     ' What a window manager does when the user closes a window: WM_DELETE_WINDOW.
