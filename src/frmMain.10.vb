@@ -30,7 +30,7 @@ Partial Friend Class frmMain
         'Check that file R00 was loaded
 
         Dim SplitFileNameArray() As String
-        SplitFileNameArray = Split(FileNameX, "\")
+        SplitFileNameArray = Split(FileNameX, IO.Path.DirectorySeparatorChar)
 
         Dim IndexX As Integer
         Dim IndexY As Integer
@@ -347,7 +347,7 @@ Partial Friend Class frmMain
         'Check that file R00 was loaded
 
         Dim SplitFileNameArray() As String
-        SplitFileNameArray = Split(FileNameX, "\")
+        SplitFileNameArray = Split(FileNameX, IO.Path.DirectorySeparatorChar)
 
         Dim IndexX As Integer
         Dim IndexY As Integer
@@ -542,7 +542,7 @@ Partial Friend Class frmMain
         'Check that file R00 was loaded
 
         Dim SplitFileNameArray() As String
-        SplitFileNameArray = Split(FileNameX, "\")
+        SplitFileNameArray = Split(FileNameX, IO.Path.DirectorySeparatorChar)
 
         Dim IndexX As Integer
         Dim IndexY As Integer

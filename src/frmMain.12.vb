@@ -86,7 +86,7 @@ Partial Class frmMain
                 '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
                 ' file loaded so get just filename and ext
                 '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-                Dim array() As String = Split(evt_file, "\") '   split the path file name 
+                Dim array() As String = Split(evt_file, IO.Path.DirectorySeparatorChar) '   split the path file name 
                 Dim strItem As Integer
                 Dim punctuation As Integer
                 ' reset punctuation mark position
@@ -836,9 +836,9 @@ Partial Class frmMain
 
                 ' code to open file created
                 If IO.File.Exists(file_Name_and_folder_To_save) Then
-                    ' Opens the saved text file with the program Windows associates with its
+                    ' Opens the saved text file with the program the desktop associates with its
                     ' extension.
-                    Process.Start(file_Name_and_folder_To_save)
+                    Open_With_Desktop(file_Name_and_folder_To_save)
                 Else
                     MsgBox("File Does Not Exist")
                 End If

@@ -86,12 +86,12 @@ Partial Class frmMain
                 RightFileName = Mid(RightFileName, 1, RightFileName.Length)
                 '   Remove file name after last /
                 Dim FileNames() As String
-                ' Keeps only the folder, with its trailing backslash. For example,
+                ' Keeps only the folder, with its trailing directory separator (a backslash on Windows). For example,
                 ' "C:\Songs\A.R00" becomes "C:\Songs\". Every file in that folder is then listed.
-                FileNames = Split(RightFileName, "\")
+                FileNames = Split(RightFileName, IO.Path.DirectorySeparatorChar)
                 RightFileName = ""
                 For i = 0 To FileNames.Length - 2   ' So get rid of last string after last /
-                    RightFileName = RightFileName & FileNames(i) & "\"
+                    RightFileName = RightFileName & FileNames(i) & IO.Path.DirectorySeparatorChar
                 Next
             End If
 
@@ -155,7 +155,7 @@ Fileload:   For i = 0 To ListBox_Playlist.Items.Count - 1
                             GoTo Next_file
                         End If
                         ' Strip out file name
-                        Dim FileNameArray() As String = Split(RightFileName, "\")
+                        Dim FileNameArray() As String = Split(RightFileName, IO.Path.DirectorySeparatorChar)
                         Dim TempArrayFileNames As Integer
                         ' Takes the last path segment containing a dot, up to its first dot. For
                         ' example, "Song.VX.R00" shows "Song".
@@ -211,7 +211,7 @@ Fileload:   For i = 0 To ListBox_Playlist.Items.Count - 1
                                     HX_Reg_Warning = 1
                                 Else : Exit Select : End If
                             Case 11
-                                If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HX-1" And HX_Reg_Warning = 0 Then
+                                If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HX1" And HX_Reg_Warning = 0 Then
                                     flag1 = MessageBox.Show(" This file is for the Yamaha Electone HX-1 -" &
                 vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
                                     If flag1 = 7 Then : Exit Select : End If

@@ -324,7 +324,7 @@ Partial Class frmMain
 
             'Open the file just created
             If IO.File.Exists(FileNameStr) Then
-                System.Diagnostics.Process.Start(FileNameStr)
+                Open_With_Desktop(FileNameStr)
             End If
         End If
 

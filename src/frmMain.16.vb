@@ -107,15 +107,15 @@ Partial Class frmMain
             Me.CommonDialog1Open.Filter = "FMP File|*.FMP|All Files|*.*"
             Current_File = FileNameToOpen()
 
-            ' This keeps the folder and drops the file name, leaving a trailing backslash.
+            ' This keeps the folder and drops the file name, leaving a trailing directory separator (a backslash on Windows).
             ' Example: "C:\Songs\Waltz.FMP" splits into 3 fields, the loop joins fields 0 to 1,
             ' and the result is "C:\Songs\".
             If Current_File.Length > 1 Then
                 Current_File = Mid(Current_File, 1, Current_File.Length)
-                Dim fields() As String = Split(Current_File, "\")
+                Dim fields() As String = Split(Current_File, IO.Path.DirectorySeparatorChar)
                 Current_File = ""
                 For j As Integer = 0 To fields.Length - 2
-                Current_File = Current_File & fields(j) & "\"
+                Current_File = Current_File & fields(j) & IO.Path.DirectorySeparatorChar
                 Next
             End If
 
@@ -203,7 +203,7 @@ ReLoad_Music:
                         If Me.DataArray.Length < 2 Then
                             MsgBox("File Error")
                         Else
-                            Dim fields() As String = Split(Current_File, "\")
+                            Dim fields() As String = Split(Current_File, IO.Path.DirectorySeparatorChar)
                             ' This searches the path fields from the end for the first one that
                             ' contains a dot, then shows that field's text before the dot.
                             ' Example: "Waltz.FMP" shows "Waltz".
@@ -449,14 +449,26 @@ ReLoad_Music:
     Private Sub Lbl_HS8_Interface_Panel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Lbl_HS8_Interface_Panel.Click
     End Sub
 
+    ''' <summary>
+    ''' Opens a document or web address with the program the desktop associates with it: the shell
+    ''' on Windows, xdg-open elsewhere, where Mono's shell opens neither.
+    ''' </summary>
+    Sub Open_With_Desktop(ByVal Target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", ControlChars.Quote & Target & ControlChars.Quote)
+        Else
+            Process.Start(Target)
+        End If
+    End Sub
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The default handler for the link is tried first. If Process.Start fails, the link is
-        ' passed to the desktop's opener instead: iexplore.exe on Windows, xdg-open elsewhere.
+        ' passed to iexplore.exe instead.
         Dim goURL As New ProcessStartInfo("http://www.organ-tools.example/hs8/index.html")
         Try
-            Process.Start(goURL)
+            Open_With_Desktop(goURL.FileName)
         Catch ex As Exception
-            Process.Start(If(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "iexplore.exe"), goURL.FileName)
+            Process.Start("iexplore.exe", goURL.FileName)
         End Try
 
     End Sub

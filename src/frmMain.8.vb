@@ -138,7 +138,7 @@ Partial Friend Class frmMain
                     ' Show the file name without extension: the last path part containing a dot is
                     ' cut before its first dot, so "C:\Songs\My.Tune.EVT" shows "My". With no dot
                     ' anywhere the last part is shown whole.
-                    Dim value() As String = VB.Split(FileName, "\")
+                    Dim value() As String = VB.Split(FileName, IO.Path.DirectorySeparatorChar)
                     Dim Name_Part As Integer
                     Dim Dot_Pos As Integer
                     For Name_Part = UBound(value) To 0 Step -1
@@ -335,6 +335,7 @@ Reset_Nbr_Hits:
                             Cnt_a = DataArray.Length - 1
                             ctSend = "F0 43 70 72 41 5B 00 F7"
                         End If
+                        Send_Long_Midi_Msg(ctSend)
 
                     ' An F1 or F2 anywhere in the data ends playback, including the 241 that
                     ' saving appends as the end byte.

@@ -102,7 +102,7 @@ Partial Class frmMain
         Dim FN_Count As Integer
         Dim InDot As Integer
 
-        FileNameArray = Split(Loaded_File, "\")
+        FileNameArray = Split(Loaded_File, IO.Path.DirectorySeparatorChar)
         For FN_Count = UBound(FileNameArray) To 0 Step -1
             InDot = InStr(FileNameArray(FN_Count), ".")
             If InDot > 0 Then

@@ -11,6 +11,8 @@ Public Class MainScreenTests
         s.Btn_Midi_Ready.PerformClick()
         Dim f = MyProject.Forms.frmMain
         If testingPanel = (f.Btn_Hide_Test_Panel.BackColor = Color.NavajoWhite) Then f.Btn_Hide_Test_Panel.PerformClick()
+        Organ.Reactions.Clear()
+        Ui.Pump(500) ' what the organ still had to say arrives
         Organ.Forget()
         Return f
     End Function
@@ -211,21 +213,10 @@ Public Class MainScreenTests
 
     <Fact>
     Sub DownloadMusicHandsItsAddressToTheDesktop()
-        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & dir & "/opened""" & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(dir, "xdg-open")).WaitForExit()
-        Dim path0 = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", dir & ":" & path0)
-        Try
-            Ui.Run(Sub()
-                       Main().Button1.PerformClick()
-                       Ui.WaitFor(Function() File.Exists(Path.Combine(dir, "opened")), "the opener")
-                   End Sub)
-        Finally
-            Environment.SetEnvironmentVariable("PATH", path0)
-        End Try
-        Assert.Equal("http://www.organ-tools.example/hs8/index.html", File.ReadAllText(Path.Combine(dir, "opened")).Trim())
+        Ui.Run(Sub()
+                   Main().Button1.PerformClick()
+                   Ui.WaitFor(Function() File.Exists(Ui.Opened) AndAlso File.ReadAllText(Ui.Opened).Contains("http://www.organ-tools.example/hs8/index.html"), "the opener")
+               End Sub)
     End Sub
 
     <Fact>

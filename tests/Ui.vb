@@ -34,6 +34,7 @@ Friend Module Ui
                              If Not Started Then
                                  Started = True
                                  Organ.Init()
+                                 Desktop()
                                  Global.VelvaTro.My.MyProject.Forms.Midi_Startup.Show()
                              End If
                              body()
@@ -46,6 +47,17 @@ Friend Module Ui
             done.Wait()
         End Using
         If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure.ToString())
+    End Sub
+
+    ''' <summary>What the desktop's opener (xdg-open) was handed, one a line.</summary>
+    Public ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "velvatro-test-" & Process.GetCurrentProcess().Id & ".opened")
+
+    ''' <summary>Puts an xdg-open first on the PATH that only notes what it is handed.</summary>
+    Private Sub Desktop()
+        Dim dir = Folder()
+        File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(dir, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
     ''' <summary>Pumps messages until the condition holds, within a generous bound.</summary>
@@ -69,18 +81,63 @@ Friend Module Ui
 
     ''' <summary>
     ''' Answers each modal dialog that opens while it runs: a timer finds it in
-    ''' Application.OpenForms and hands it to the answer, which fills it and clicks its button.
+    ''' Application.OpenForms and hands it to the answer, which fills it and clicks its button, or
+    ''' returns False to be asked again at the next tick.
     ''' </summary>
-    Function Answer(answerIt As Action(Of Form)) As IDisposable
+    Function Answer(answerIt As Func(Of Form, Boolean)) As IDisposable
         Dim seen As New HashSet(Of Form)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal AndAlso f.Visible AndAlso seen.Add(f) Then answerIt(f)
+                                   If f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f) AndAlso answerIt(f) Then seen.Add(f)
                                Next
                            End Sub
         t.Start()
         Return t
+    End Function
+
+    Function Answer(answerIt As Action(Of Form)) As IDisposable
+        Return Answer(Function(f)
+                          answerIt(f)
+                          Return True
+                      End Function)
+    End Function
+
+    ''' <summary>
+    ''' Answers as a user: a file dialog with the next of the paths, once ready holds; a message
+    ''' box with OK, or Yes (No where yes is False), keeping its text in said.
+    ''' </summary>
+    Function User(said As List(Of String), files As IEnumerable(Of String), Optional yes As Boolean = True, Optional ready As Func(Of Boolean) = Nothing) As IDisposable
+        Dim paths As New Queue(Of String)(files)
+        Return Answer(Function(box)
+                          If box.GetType().Name = "DialogForm" Then
+                              If ready IsNot Nothing AndAlso Not ready() Then Return False
+                              All(Of ComboBox)(box).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = paths.Dequeue()
+                              ClickButton(box, "Save", "Open")
+                          Else
+                              said.Add(MessageOf(box))
+                              ClickButton(box, "OK", If(yes, "Yes", "No"))
+                          End If
+                          Return True
+                      End Function)
+    End Function
+
+    ''' <summary>Runs each step once its condition holds, in order, while the program runs.</summary>
+    Function Steps(ParamArray todo As (Condition As Func(Of Boolean), Act As Action)()) As IDisposable
+        Dim pending As New Queue(Of (Condition As Func(Of Boolean), Act As Action))(todo)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 20}
+        AddHandler t.Tick, Sub()
+                               If pending.Count > 0 AndAlso pending.Peek().Condition() Then pending.Dequeue().Act()
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>A new empty folder for a test's files.</summary>
+    Function Folder() As String
+        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(dir)
+        Return dir
     End Function
 
     ''' <summary>The text a message box shows.</summary>
@@ -127,18 +184,32 @@ Friend Module Organ
         t.Start()
     End Sub
 
+    ''' <summary>What the organ does when the program sends a given message.</summary>
+    Public ReadOnly Reactions As New Dictionary(Of String, Action)
+
     Private Sub Play()
-        Dim answered As Long = 0
+        Dim heard As Long = 0
         Do
             Thread.Sleep(20)
-            Dim all = ReadOut(0)
-            Dim requests = all.LongCount(Function(l) l = "F0 43 70 70 30 F7")
-            If requests > answered Then
-                If AnswerModel Then Send("F0 43 70 19 00 F7")
-                answered = requests
-            End If
+            Dim lines = ReadOut(heard)
+            heard += lines.Sum(Function(l) l.Length + 1)
+            For Each line In lines
+                If line = "F0 43 70 70 30 F7" And AnswerModel Then Send("F0 43 70 19 00 F7")
+                Dim react As Action = Nothing
+                If Reactions.TryGetValue(line, react) Then react()
+            Next
             If Clock Then Send("F8")
         Loop
+    End Sub
+
+    ''' <summary>Stops the clock for a while, as the organ does while it takes in a dump.</summary>
+    Sub Silence(ms As Integer)
+        Clock = False
+        Dim t As New Thread(Sub()
+                                Thread.Sleep(ms)
+                                Clock = True
+                            End Sub) With {.IsBackground = True}
+        t.Start()
     End Sub
 
     Sub Send(ParamArray lines As String())
@@ -161,6 +232,7 @@ Friend Module Organ
         Using f As New FileStream(OutFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             f.Seek(from, SeekOrigin.Begin)
             Dim text = New StreamReader(f).ReadToEnd()
+            text = text.Substring(0, text.LastIndexOf(vbLf) + 1) ' whole lines only
             Return text.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).ToList()
         End Using
     End Function
