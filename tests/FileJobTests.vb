@@ -242,6 +242,32 @@ Public Class FileJobTests
     End Sub
 
     <Fact>
+    Sub PlaylistAsksNothingForAnHx1FileOnAnHx1Organ()
+        Ui.Run(Sub()
+                   Dim f = MainScreenTests.Main()
+                   Dim dir = Ui.Folder(), said As New List(Of String)
+                   File.WriteAllBytes(dir & "/hx.R00", Bytes("F0 43 70 0B 01 F7"))
+                   File.WriteAllBytes(dir & "/hx.EVT", Evt("C0 02"))
+                   OrganLoads()
+                   Organ.Identity = "F0 43 70 0B 00 F7"
+                   Organ.Forget()
+                   Try
+                       Using Ui.User(said, {dir & "/hx.R00"}, yes:=False)
+                           f.Btn_Playlist.PerformClick()
+                       End Using
+                   Finally
+                       Organ.Identity = "F0 43 70 19 00 F7"
+                   End Try
+                   Assert.Equal("Yamaha Electone HX1", f.Lbl_Electone_Model.Text)
+                   Assert.Empty(said)
+                   Assert.True(Has(Organ.Sent(), "F0 43 70 70 20 F7", "F0 43 70 0B 01", "C0 00"))
+                   Assert.Contains("C0 02", Organ.Sent())
+                   Organ.Send(Organ.Identity)
+                   Ui.WaitFor(Function() f.Lbl_Electone_Model.Text = "Yamaha Electone HS8", "the HS8 again")
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub FmpPlaylistLoadsAndStartsEachFile()
         Ui.Run(Sub()
                    Dim f = MainScreenTests.Main()

@@ -172,6 +172,7 @@ Friend Module Organ
     Public ReadOnly InFile As String = Path.Combine(Path.GetTempPath(), "velvatro-test-" & Process.GetCurrentProcess().Id & ".in")
     Public ReadOnly OutFile As String = Path.ChangeExtension(InFile, ".out")
     Public AnswerModel As Boolean = True
+    Public Identity As String = "F0 43 70 19 00 F7" ' an HS8
     Public Clock As Boolean = True
     Private Mark As Long
 
@@ -194,7 +195,7 @@ Friend Module Organ
             Dim lines = ReadOut(heard)
             heard += lines.Sum(Function(l) l.Length + 1)
             For Each line In lines
-                If line = "F0 43 70 70 30 F7" And AnswerModel Then Send("F0 43 70 19 00 F7")
+                If line = "F0 43 70 70 30 F7" And AnswerModel Then Send(Identity)
                 Dim react As Action = Nothing
                 If Reactions.TryGetValue(line, react) Then react()
             Next
