@@ -5,9 +5,10 @@
 # Uses MIDI_STUB_IN (what the organ sends) and MIDI_STUB_OUT (what the program sent).
 : "${MIDI_STUB_IN:?}" "${MIDI_STUB_OUT:?}"
 touch "$MIDI_STUB_IN" "$MIDI_STUB_OUT"
+trap 'pkill -P $$' EXIT
+trap 'exit' TERM INT
 while sleep 0.021; do echo F8 >> "$MIDI_STUB_IN"; done &
-clock=$!
-trap 'kill $clock 2>/dev/null' EXIT
 tail -n 0 -F "$MIDI_STUB_OUT" 2>/dev/null | while read -r line; do
   [ "$line" = "F0 43 70 70 30 F7" ] && echo "F0 43 70 19 00 F7" >> "$MIDI_STUB_IN"
-done
+done &
+wait
