@@ -191,13 +191,18 @@ Public Class FileJobTests
                    Dim f = MainScreenTests.Main()
                    Dim dir = Ui.Folder(), said As New List(Of String)
                    File.WriteAllBytes(dir & "/song.R00", Bytes(Dump))
-                   File.WriteAllBytes(dir & "/song.EVT", Evt("C0 05 90 3C 40 F0 43 70 70 78 03 00 F7 80 3C 00"))
+                   File.WriteAllBytes(dir & "/song.EVT", Evt("C0 05 90 3C 40 F0 43 70 70 78 03 00 F7 F3 FF F3 FF 80 3C 00"))
                    OrganLoads()
                    Organ.Forget()
-                   Using Ui.User(said, {dir & "/song.R00"})
+                   Dim played = Function(n As Integer) Organ.Sent().LongCount(Function(l) l = "C0 05") >= n
+                   Using answers = Ui.User(said, {dir & "/song.R00"}),
+                         steps = Ui.Steps((Function() played(1), Sub() f.Btn_Repeat.PerformClick()), ' once more
+                                          (Function() played(2), Sub() f.Btn_Repeat.PerformClick()))
                        f.Btn_Load_R00_and_Event.PerformClick()
                    End Using
                    Dim sent = Organ.Sent()
+                   Assert.Equal(2, sent.LongCount(Function(l) l = "C0 05"))
+                   Assert.Equal(1, sent.LongCount(Function(l) l = "F0 43 70 70 20 F7")) ' the registration is sent once
                    Assert.True(Has(sent, "F0 43 70 70 20 F7", Dump.Substring(0, Dump.Length - 3), "C0 00", "C1 00", "C2 00", "CF 00"))
                    Assert.True(Has(sent, "F0 43 73 01 03 F7", "C0 05", "90 3C 40", "F0 43 70 70 78 03 00 F7"))
                    Assert.Equal("F0 43 70 70 70 02 F7", sent.Last())
