@@ -38,7 +38,8 @@ typedef void (*midi_cb)(int32_t h, uint32_t msg, int32_t inst, int32_t p1, int32
 static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 static midi_cb in_cb;
 static int32_t in_inst;
-static int in_open, out_open, started;
+static int in_open, out_open;
+static volatile int started; /* read by the input thread */
 static pthread_t reader;
 static MIDIHDR *queue[MAXQ];
 static int qhead, qcount;
