@@ -110,7 +110,7 @@ Partial Friend Class frmMain
                 Else
                     fstax = InParam1(LastCount) And 255
                     If Hex(InParam1(LastCount)) = "F8" Then
-                        ReDim Preserve EVT_Array(EVT_Array.Length + 1)
+                        ReDim Preserve EVT_Array(EVT_Array.Length)
                         EVT_Array(EVT_Array.Length - 1) = InParam1(LastCount)
                     End If
                 End If

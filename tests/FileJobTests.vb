@@ -149,10 +149,13 @@ Public Class FileJobTests
                    Assert.Equal("Recording On", f.Btn_Save_Midi_In.Text)
                    Organ.Send("90 3C 40", "F0 43 70 70 12 F7")
                    Ui.WaitFor(Function() Hex(f.EVT_Array).Contains("F0 43 70 70 12 F7"), "the messages recorded")
+                   Dim recorded = f.EVT_Array.Length
+                   Ui.WaitFor(Function() f.EVT_Array.Length >= recorded + 4, "clocks recorded")
                    Using Ui.User(said, {dir & "/in.EVA"})
                        f.Btn_Save_Midi_In.PerformClick()
                    End Using
                    Assert.Contains("90 3C 40", Hex(File.ReadAllBytes(dir & "/in.EVA")))
+                   Assert.Contains("F8 F8", Hex(File.ReadAllBytes(dir & "/in.EVA"))) ' a clock is one byte
                    Ui.WaitFor(Function() File.Exists(Ui.Opened) AndAlso File.ReadAllText(Ui.Opened).Contains(dir & "/in.EVA"), "the file opened")
                    File.WriteAllBytes(dir & "/raw.EVA", Bytes("F0 43 70 70 12 F7 00"))
                    Organ.Forget()
