@@ -1,5 +1,6 @@
 #!/usr/bin/env bash
-# Starts the program with the MIDI stand-in (winmm.c) and the organ stand-in (organ.sh).
+# Starts the program with the MIDI stand-in (winmm.c), the organ stand-in (organ.sh) and the
+# font stand-in (fonts.conf).
 # The organ's side of the cable: MIDI_STUB_IN (default /tmp/organ.in) and MIDI_STUB_OUT
 # (default /tmp/organ.out). Run it on a desktop, or under xvfb-run.
 set -e
@@ -11,4 +12,4 @@ stubs/build.sh
 stubs/organ.sh & organ=$!
 trap 'kill $organ 2>/dev/null' EXIT
 sleep 1
-MONO_IOMAP=all LD_LIBRARY_PATH="$PWD/stubs/lib" mono src/bin/Debug/net48/VelvaTro.exe
+MONO_IOMAP=all LD_LIBRARY_PATH="$PWD/stubs/lib" FONTCONFIG_FILE="$PWD/stubs/fonts.conf" mono src/bin/Debug/net48/VelvaTro.exe

@@ -41,6 +41,9 @@ Public Class MainScreenTests
                    Assert.Equal("Hide Testing Panel", f.Btn_Hide_Test_Panel.Text)
                    Assert.True(f.Txt_Short_Midi_Msgs.Visible And f.Btn_Note_Test.Visible)
                    Assert.Equal(New Size(1218, 840), f.Size)
+                   ' Every visible control ends inside the window, as the form is laid out.
+                   Assert.Empty(Ui.All(Of Control)(f).Where(Function(c) c.Visible AndAlso
+                                    Not f.ClientRectangle.Contains(f.PointToClient(c.Parent.PointToScreen(New Point(c.Right - 1, c.Bottom - 1))))).Select(Function(c) c.Name))
                    f.Btn_Hide_Test_Panel.PerformClick()
                    Assert.Equal("Show Testing Panel", f.Btn_Hide_Test_Panel.Text)
                    Assert.False(f.Txt_Short_Midi_Msgs.Visible Or f.Btn_Note_Test.Visible)
