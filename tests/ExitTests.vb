@@ -8,7 +8,7 @@ Imports System.Threading
 ''' </summary>
 Public Class ExitTests
 
-    Private Shared Function RunProgram(act As Action(Of String)) As String()
+    Friend Shared Function RunProgram(act As Action(Of String), Optional settings As String = Nothing) As String()
         ' The program in this process hides its windows, so that the clicks reach the child's.
         Ui.Run(Sub()
                    For Each f In Application.OpenForms.Cast(Of Form).ToList()
@@ -24,6 +24,7 @@ Public Class ExitTests
         Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "VelvaTro.exe") & """") With {.UseShellExecute = False}
         start.EnvironmentVariables("MIDI_STUB_IN") = inFile
         start.EnvironmentVariables("MIDI_STUB_OUT") = outFile
+        start.EnvironmentVariables("XDG_DATA_HOME") = If(settings, dir) ' where the program keeps its settings
         Dim organ As New ProcessStartInfo("bash", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "stubs", "organ.sh")) With {.UseShellExecute = False}
         organ.EnvironmentVariables("MIDI_STUB_IN") = inFile
         organ.EnvironmentVariables("MIDI_STUB_OUT") = outFile
@@ -42,24 +43,27 @@ Public Class ExitTests
         Return File.ReadAllLines(outFile)
     End Function
 
-    ''' <summary>Waits for a visible window whose title holds the text, and gives its id.</summary>
-    Private Shared Function Find(title As String) As String
-        Dim search = Process.Start(New ProcessStartInfo("xdotool", "search --sync --onlyvisible --name """ & title & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    ''' <summary>Waits a minute at most for a visible window whose title holds the text, and gives its id.</summary>
+    Friend Shared Function Find(title As String) As String
+        Dim search = Process.Start(New ProcessStartInfo("timeout", "60 xdotool search --sync --onlyvisible --name """ & title & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Return search.StandardOutput.ReadLine()
     End Function
 
-    Private Shared Sub Xdotool(args As String)
+    ''' <summary>The start screen's File, Exit.</summary>
+    Friend Shared Sub FileExit(window As String)
+        Xdotool("mousemove --window " & window & " 20 12 click 1")
+        Thread.Sleep(1000)
+        Xdotool("mousemove --window " & window & " 40 57 click 1")
+    End Sub
+
+    Friend Shared Sub Xdotool(args As String)
         Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False}).WaitForExit()
     End Sub
 
     <Fact>
     Sub ExitAndClosingTheWindowSilenceTheOrganAndEndTheProgram()
         Dim notesOff = {"B1 7B 00", "B2 7B 00", "B3 7B 00", "BF 7B 00", "FC"}
-        Dim sent = RunProgram(Sub(w)
-                                  Xdotool("mousemove --window " & w & " 20 12 click 1") ' File
-                                  Thread.Sleep(1000)
-                                  Xdotool("mousemove --window " & w & " 40 57 click 1") ' Exit
-                              End Sub)
+        Dim sent = RunProgram(AddressOf FileExit)
         Assert.Equal(notesOff, sent.Skip(sent.Length - 5))
         sent = RunProgram(AddressOf CloseWindow)
         Assert.Equal(notesOff, sent.Skip(sent.Length - 5))

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Threading
 Imports MyProject = VelvaTro.My.MyProject
 
 ''' <summary>The jobs of the start screen, through its own controls.</summary>
@@ -91,24 +92,23 @@ Public Class StartScreenTests
 
     <Fact>
     Sub ChangeSetsAndKeepsTheDefaultDevice()
-        Ui.Run(Sub()
-                   Dim s = Startup()
-                   Dim typed = "Virtual"
-                   Using Ui.Answer(Sub(box)
-                                       Ui.All(Of TextBox)(box).Single().Text = typed
-                                       Ui.ClickButton(box, "OK")
-                                   End Sub)
-                       s.Btn_Change_MIDI_Default_Device.PerformClick()
-                       Assert.Equal("Virtual", s.Lbl_Default_MIDI.Text)
-                       typed = ""
-                       s.Btn_Change_MIDI_Default_Device.PerformClick()
-                   End Using
-                   Assert.Equal("Virtual", s.Lbl_Default_MIDI.Text)
-                   Global.VelvaTro.My.MySettings.Default.Reload()
-                   Assert.Equal("Virtual", Global.VelvaTro.My.MySettings.Default.Default_MIDI)
-                   Global.VelvaTro.My.MySettings.Default.Reset()
-                   s.Lbl_Default_MIDI.Text = "UM-ONE"
-               End Sub)
+        ' The program keeps the setting in its own configuration: it runs itself, and starts again.
+        Dim settings = Ui.Folder(), kept As String = Nothing
+        ExitTests.RunProgram(Sub(w)
+                                 For Each keys In {"type Virtual", "key BackSpace"} ' an empty entry changes nothing
+                                     ExitTests.Xdotool("mousemove --window " & w & " 441 310 click 1") ' Change
+                                     ExitTests.Xdotool("windowfocus --sync " & ExitTests.Find("InputBox Test") & " " & keys)
+                                     ExitTests.Xdotool("key Return")
+                                     ExitTests.Find("^Virtual$") ' the label
+                                 Next
+                                 Thread.Sleep(1000)
+                                 ExitTests.FileExit(w)
+                             End Sub, settings)
+        ExitTests.RunProgram(Sub(w)
+                                 kept = ExitTests.Find("^Virtual$")
+                                 ExitTests.FileExit(w)
+                             End Sub, settings)
+        Assert.True(kept IsNot Nothing, "the label shows the device set before")
     End Sub
 
     <Fact>
