@@ -31,7 +31,7 @@ Public Class ExitTests
         Using organSide = Process.Start(organ), program = Process.Start(start)
             Try
                 Dim window = Find("HSx Midi - by Alex Keys")
-                Thread.Sleep(2000) ' the start screen finishes its checks
+                Find("^Yamaha Electone HS8$") ' the start screen has found the organ
                 act(window)
                 Assert.True(program.WaitForExit(60000), "the program ends")
             Finally

@@ -126,7 +126,7 @@ Public Class FileJobTests
                    Assert.Equal(Color.Salmon, f.Btn_Record_Realtime.BackColor)
                    Assert.Equal(Dump, Hex(File.ReadAllBytes(dir & "/take.R00")))
                    Organ.Send("90 3C 40")
-                   Ui.Pump(300)
+                   Ui.WaitFor(Function() Hex(f.EVT_Array).Contains("90 3C 40 FE 78 F3"), "the clock's timing after the note")
                    Organ.Send("80 3C 00")
                    Ui.WaitFor(Function() Hex(f.EVT_Array).Contains("80 3C 00"), "the notes recorded")
                    Using Ui.User(said, {})

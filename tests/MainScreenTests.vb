@@ -12,7 +12,7 @@ Public Class MainScreenTests
         Dim f = MyProject.Forms.frmMain
         If testingPanel = (f.Btn_Hide_Test_Panel.BackColor = Color.NavajoWhite) Then f.Btn_Hide_Test_Panel.PerformClick()
         Organ.Reactions.Clear()
-        Ui.Pump(500) ' what the organ still had to say arrives
+        Organ.Settle(f.Lbl_Electone_Model) ' what the organ still had to say arrives
         Organ.Forget()
         Return f
     End Function

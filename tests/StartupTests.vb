@@ -21,8 +21,10 @@ Public Class StartupTests
         Ui.Run(Sub()
                    Dim s = MyProject.Forms.Midi_Startup
                    s.Show()
-                   Organ.AnswerModel = False
-                   Ui.Pump(1000) ' answers to earlier requests arrive first
+                   SyncLock Organ.InFile
+                       Organ.AnswerModel = False ' no answer is on its way from here on
+                   End SyncLock
+                   Organ.Settle(s.Lbl_Electone_Model) ' answers to earlier requests arrive first
                    s.Lbl_Electone_Model.Text = ""
                    Dim said As New List(Of String)
                    Using Ui.Answer(Sub(box)
@@ -30,12 +32,12 @@ Public Class StartupTests
                                        Ui.ClickButton(box, "OK")
                                    End Sub)
                        s.Btn_Model_Request.PerformClick()
+                       Assert.Contains(said, Function(m) m.StartsWith("No Organ detected"))
+                       Assert.Equal("", s.Lbl_Electone_Model.Text)
+                       Organ.AnswerModel = True
+                       s.Btn_Model_Request.PerformClick() ' the organ answers again
+                       Ui.WaitFor(Function() s.Lbl_Electone_Model.Text = "Yamaha Electone HS8", "the organ's answer")
                    End Using
-                   Organ.AnswerModel = True
-                   Assert.Contains(said, Function(m) m.StartsWith("No Organ detected"))
-                   Assert.Equal("", s.Lbl_Electone_Model.Text)
-                   s.Btn_Model_Request.PerformClick() ' the organ answers again
-                   Assert.Equal("Yamaha Electone HS8", s.Lbl_Electone_Model.Text)
                End Sub)
     End Sub
 

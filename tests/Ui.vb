@@ -195,7 +195,9 @@ Friend Module Organ
             Dim lines = ReadOut(heard)
             heard += lines.Sum(Function(l) l.Length + 1)
             For Each line In lines
-                If line = "F0 43 70 70 30 F7" And AnswerModel Then Send(Identity)
+                SyncLock InFile ' AnswerModel, as read here, holds until its answer is sent
+                    If line = "F0 43 70 70 30 F7" And AnswerModel Then Send(Identity)
+                End SyncLock
                 Dim react As Action = Nothing
                 If Reactions.TryGetValue(line, react) Then react()
             Next
@@ -211,6 +213,16 @@ Friend Module Organ
                                 Clock = True
                             End Sub) With {.IsBackground = True}
         t.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Waits until the program has taken in all that the organ said so far: the organ says who it
+    ''' is once more, after all of it, and the program shows that on the model label.
+    ''' </summary>
+    Sub Settle(model As Label)
+        model.Text = ""
+        Send(Identity)
+        Ui.WaitFor(Function() model.Text <> "", "the organ's identity")
     End Sub
 
     Sub Send(ParamArray lines As String())
