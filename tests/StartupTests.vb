@@ -31,10 +31,13 @@ Public Class StartupTests
                                        said.Add(Ui.MessageOf(box))
                                        Ui.ClickButton(box, "OK")
                                    End Sub)
-                       s.Btn_Model_Request.PerformClick()
-                       Assert.Contains(said, Function(m) m.StartsWith("No Organ detected"))
-                       Assert.Equal("", s.Lbl_Electone_Model.Text)
-                       Organ.AnswerModel = True
+                       Try
+                           s.Btn_Model_Request.PerformClick()
+                           Assert.Contains(said, Function(m) m.StartsWith("No Organ detected"))
+                           Assert.Equal("", s.Lbl_Electone_Model.Text)
+                       Finally
+                           Organ.AnswerModel = True
+                       End Try
                        s.Btn_Model_Request.PerformClick() ' the organ answers again
                        Ui.WaitFor(Function() s.Lbl_Electone_Model.Text = "Yamaha Electone HS8", "the organ's answer")
                    End Using
