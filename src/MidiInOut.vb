@@ -580,9 +580,11 @@ Module MidiInOut
         Dim retCode As Integer
         Dim mButtonPressed As String
 
-        ' Counters are reset before opening so the callback's indices start again at slot 0.
+        ' Counters are reset before opening so the callback's indices start again at slot 0, and
+        ' the slots' sysex lengths are cleared so that no message of the last opening is read again.
         InCount = 0
         LastCount = 0
+        Array.Clear(InVector, 0, InVector.Length)
         MoreData = 0
         ErrFlag = 0
         InSyx = 0

@@ -52,6 +52,16 @@ Public Class StartScreenTests
                    Assert.False(s.Btn_Midi_Ports_Rescan.Visible)
                    Assert.Contains("F0 43 70 70 30 F7", Organ.Sent())
                    Assert.Equal("Yamaha Electone HS8", s.Lbl_Electone_Model.Text)
+                   ' What came in before the ports reopen is not taken in again after.
+                   Dim taken = Function() BitConverter.ToString(MyProject.Forms.frmMain.RegistrationArray).Split({"43-70-70-7F-F7"}, StringSplitOptions.None).Length - 1
+                   Dim before = taken()
+                   Organ.Send("F0 43 70 70 7F F7")
+                   Ui.WaitFor(Function() taken() = before + 1, "the message")
+                   Dim slot = MidiInOut.LastCount
+                   s.Btn_Close_Midi.PerformClick()
+                   s.Btn_Midi_Ports_Rescan.PerformClick()
+                   Ui.WaitFor(Function() MidiInOut.LastCount > slot, "the messages past its slot")
+                   Assert.Equal(before + 1, taken())
                End Sub)
     End Sub
 
