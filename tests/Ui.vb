@@ -216,13 +216,15 @@ Friend Module Organ
     End Sub
 
     ''' <summary>
-    ''' Waits until the program has taken in all that the organ said so far: the organ says who it
-    ''' is once more, after all of it, and the program shows that on the model label.
+    ''' Waits until the program has taken in all that the organ said so far: after all of it the
+    ''' organ says that it is an HS6, which nothing else says, and then who it is; the program
+    ''' shows each on the model label.
     ''' </summary>
     Sub Settle(model As Label)
-        model.Text = ""
+        Send("F0 43 70 17 00 F7")
+        Ui.WaitFor(Function() model.Text = "Yamaha Electone HS6", "the HS6 after what the organ said")
         Send(Identity)
-        Ui.WaitFor(Function() model.Text <> "", "the organ's identity")
+        Ui.WaitFor(Function() model.Text <> "Yamaha Electone HS6", "the organ's identity")
     End Sub
 
     Sub Send(ParamArray lines As String())
