@@ -72,7 +72,8 @@ Public Class ExitTests
     <Fact>
     Sub MainScreenExitAsksThenSilencesTheOrganAndEndsTheProgram()
         Dim sent = RunProgram(Sub(w)
-                                  Xdotool("mousemove --window " & w & " 330 125 click 1") ' the Ready button
+                                  Find("HERE TO START") ' the Ready button shows once the organ is found
+                                  Xdotool("mousemove --window " & w & " 330 125 click 1")
                                   Dim main = Find("HSx Midi - by Pat Doe")
                                   Thread.Sleep(1000)
                                   Xdotool("mousemove --window " & main & " 20 12 click 1") ' File

@@ -217,12 +217,16 @@ Friend Module Organ
 
     ''' <summary>
     ''' Waits until the program has taken in all that the organ said so far: after all of it the
-    ''' organ says that it is an HS6, which nothing else says, and then who it is; the program
-    ''' shows each on the model label.
+    ''' organ says that it is an HS6, which nothing else says, again every few seconds until the
+    ''' program shows it on the model label, and then who it is.
     ''' </summary>
     Sub Settle(model As Label)
-        Send("F0 43 70 17 00 F7")
-        Ui.WaitFor(Function() model.Text = "Yamaha Electone HS6", "the HS6 after what the organ said")
+        Dim said As Stopwatch = Nothing
+        Ui.WaitFor(Function()
+                       If model.Text = "Yamaha Electone HS6" Then Return True
+                       If said Is Nothing OrElse said.ElapsedMilliseconds > 3000 Then Send("F0 43 70 17 00 F7") : said = Stopwatch.StartNew()
+                       Return False
+                   End Function, "the HS6 after what the organ said", 60)
         Send(Identity)
         Ui.WaitFor(Function() model.Text <> "Yamaha Electone HS6", "the organ's identity")
     End Sub
