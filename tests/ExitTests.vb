@@ -43,10 +43,19 @@ Public Class ExitTests
         Return File.ReadAllLines(outFile)
     End Function
 
-    ''' <summary>Waits a minute at most for a visible window whose title holds the text, and gives its id.</summary>
+    ''' <summary>
+    ''' Waits a minute at most for a visible window whose title holds the text, and gives its id.
+    ''' A search ends without an answer when a window goes away while it looks: it is made again.
+    ''' </summary>
     Friend Shared Function Find(title As String) As String
-        Dim search = Process.Start(New ProcessStartInfo("timeout", "60 xdotool search --sync --onlyvisible --name """ & title & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Return search.StandardOutput.ReadLine()
+        Dim sw = Stopwatch.StartNew()
+        Do
+            Dim search = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name """ & title & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim id = search.StandardOutput.ReadLine()
+            search.WaitForExit()
+            If id IsNot Nothing OrElse sw.Elapsed.TotalSeconds > 60 Then Return id
+            Thread.Sleep(100)
+        Loop
     End Function
 
     ''' <summary>The start screen's File, Exit.</summary>
