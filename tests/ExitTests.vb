@@ -16,8 +16,7 @@ Public Class ExitTests
                    Next
                    Ui.Pump(200)
                End Sub)
-        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(dir)
+        Dim dir = Ui.Folder()
         Dim inFile = Path.Combine(dir, "in"), outFile = Path.Combine(dir, "out")
         File.WriteAllText(inFile, "")
         File.WriteAllText(outFile, "")
