@@ -236,7 +236,7 @@ Public Class Midi_Startup
     Private Sub ViewHelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewHelpToolStripMenuItem.Click
         Try
             ' The help file is looked up next to the executable, not in the current directory.
-            System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & "\User Manual.chm")
+            frmMain.Open_With_Desktop(System.Windows.Forms.Application.StartupPath & IO.Path.DirectorySeparatorChar & "User Manual.chm")
         Catch exp As Exception
             MsgBox("Can't find the file -- User Manual.chm -- Place this file in the" & vbCrLf & " same director as the --- VelvaTro.EXE --- file")
         End Try

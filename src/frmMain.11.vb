@@ -128,9 +128,9 @@ Partial Friend Class frmMain
 
     Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
         Try
-            ' Process.Start throws if the help file is missing, so every exception ends in the
+            ' Open_With_Desktop throws if the help file is missing, so every exception ends in the
             ' message below.
-            Process.Start(Application.StartupPath & "\User Manual.chm")
+            Open_With_Desktop(Application.StartupPath & IO.Path.DirectorySeparatorChar & "User Manual.chm")
         Catch ex As System.Exception
             MsgBox("Can't find the file -- User Manual.chm -- Place this file in the" & vbCrLf &
             " same director as the --- VelvaTro.EXE --- file")

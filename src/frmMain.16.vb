@@ -451,10 +451,12 @@ ReLoad_Music:
 
     ''' <summary>
     ''' Opens a document or web address with the program the desktop associates with it: the shell
-    ''' on Windows, xdg-open elsewhere, where Mono's shell opens neither.
+    ''' on Windows, xdg-open elsewhere, where Mono's shell opens neither. A document that is not
+    ''' there throws, as the shell does.
     ''' </summary>
     Sub Open_With_Desktop(ByVal Target As String)
         If Environment.OSVersion.Platform = PlatformID.Unix Then
+            If IO.Path.IsPathRooted(Target) AndAlso Not IO.File.Exists(Target) Then Throw New IO.FileNotFoundException(Target)
             Process.Start("xdg-open", ControlChars.Quote & Target & ControlChars.Quote)
         Else
             Process.Start(Target)

@@ -223,6 +223,30 @@ Public Class MainScreenTests
     End Sub
 
     <Fact>
+    Sub ViewHelpOnBothScreensOpensTheManualBesideTheProgramOrSaysItIsMissing()
+        Ui.Run(Sub()
+                   Dim s = MyProject.Forms.Midi_Startup, manual = Path.Combine(Application.StartupPath, "User Manual.chm"), said As New List(Of String)
+                   Dim opened = Function() If(File.Exists(Ui.Opened), File.ReadAllLines(Ui.Opened).Count(Function(l) l = manual), 0)
+                   File.WriteAllText(manual, "")
+                   Using Ui.User(said, {})
+                       Try
+                           s.ViewHelpToolStripMenuItem.PerformClick()
+                           Main().HelpToolStripMenuItem1.PerformClick()
+                           Ui.WaitFor(Function() opened() = 2, "the manual handed to the opener from both screens")
+                       Finally
+                           File.Delete(manual)
+                       End Try
+                       MyProject.Forms.frmMain.HelpToolStripMenuItem1.PerformClick()
+                       s.ViewHelpToolStripMenuItem.PerformClick()
+                   End Using
+                   Assert.Equal(2, said.Count)
+                   Assert.All(said, Sub(m) Assert.StartsWith("Can't find the file -- User Manual.chm", m))
+                   Ui.Pump(300)
+                   Assert.Equal(2, opened())
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub MenusGoBackToTheStartScreenShowAboutAndAskBeforeExit()
         Ui.Run(Sub()
                    Dim f = Main()
