@@ -94,6 +94,7 @@ Module MidiInOut
     ''' </summary>
     Public Const MHDR_VALID As Integer = &H1 + &H2 + &H4
     Public Const MMSYSERR_NOERROR As Integer = 0
+    Public Const MIDIERR_STILLPLAYING As Integer = 65
     Public Const CALLBACK_FUNCTION As Integer = &H30000
     Public Const MAXPNAMELEN As Short = 32
     Public Const MAXMSG As Short = 30000
@@ -137,6 +138,10 @@ Module MidiInOut
     Public MidiAlloc As Boolean, PassSysex As Boolean, TrackMidi As Boolean
 
     Private zhandle As GCHandle
+    ''' <summary>
+    ''' The UI thread that opened the ports. The input callback hands it the headers to recycle.
+    ''' </summary>
+    Private UiContext As System.Threading.SynchronizationContext
 
     <DllImport("winmm.dll", CharSet:=CharSet.Ansi, SetLastError:=True, ExactSpelling:=True)> _
     Public Function midiInAddBuffer(ByVal hMidiIn As Integer, ByRef lpMidiInHdr As MIDIHDR, ByVal uSize As Integer) As Integer
@@ -354,9 +359,9 @@ Module MidiInOut
 
     ''' <summary>
     ''' Reads the MIDIHDR at the address the driver passed. It copies dwBytesRecorded bytes into the
-    ''' SyxData of slot HdrCount before the caller has checked that dwUser belongs to that slot.
-    ''' SyxData must hold at least that many bytes or Marshal.Copy throws. Returns dwUser, the slot
-    ''' number SysExAdd stored.
+    ''' SyxData of slot dwUser, the slot the header belongs to, even when the headers come back out
+    ''' of order. SyxData must hold at least that many bytes or Marshal.Copy throws. Returns dwUser,
+    ''' the slot number SysExAdd stored.
     ''' </summary>
     Function FromMidiLongMsg(ByVal ptrhdr As Integer) As Integer
         'This function takes address of data, gets data on structure hdr, then transfers
@@ -372,7 +377,7 @@ Module MidiInOut
         Dim hdataset As Integer
         hdataset = hdr.dwBytesRecorded
         'Don't use handle to move data, actual data is moved
-        Marshal.Copy(hdr.lpData, mHdrData(MidiInOut.HdrCount).SyxData, 0, hdataset)
+        Marshal.Copy(hdr.lpData, mHdrData(hdr.dwUser).SyxData, 0, hdataset)
         Return (hdr.dwUser)
 
     End Function
@@ -443,7 +448,7 @@ Module MidiInOut
                 InVector(InCount).SyxStart = SyxCount
                 ' Reads the count from the pinned pool element, which the driver updates in place.
                 InVector(InCount).SyxLength = mHdrs(HdrCount).hdr.dwBytesRecorded
-                For yy = 0 To mHdrs(HdrCount).hdr.dwBytesRecorded
+                For yy = 0 To mHdrs(HdrCount).hdr.dwBytesRecorded - 1
                     SyxString(SyxCount + yy) = mHdrData(HdrCount).SyxData(yy)
                 Next
 
@@ -453,13 +458,9 @@ Module MidiInOut
                 If SyxCount >= MAXSYX Then SyxCount = 0
 
                 ' A header that comes back empty is not re-queued, so after a reset the pool
-                ' drains instead of refilling. Headers that are recycled use Myalloc False and
-                ' keep their existing buffer.
-                If mHdrs(HdrCount).hdr.dwBytesRecorded <> 0 Then
-                    If PassSysex Then MidiSendLong(mHdrData(HdrCount).SyxData, mHdrs(HdrCount).hdr.dwBytesRecorded)
-                    SysExAdd(HdrCount, False)  'recycle hdr
-
-                End If
+                ' drains instead of refilling. A callback may call no MIDI function but the sends
+                ' and may show no message box, so the UI thread recycles the header.
+                If mHdrs(HdrCount).hdr.dwBytesRecorded <> 0 Then UiContext.Post(AddressOf RecycleHeader, HdrCount)
 
                 ' Moves the expected slot on to the next header and wraps after NUMHDRS.
                 HdrCount = HdrCount + 1
@@ -469,6 +470,18 @@ Module MidiInOut
                 ErrFlag = ErrFlag + 1
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Runs on the UI thread for a header the callback took in: passes its sysex on when PassSysex
+    ''' is on, then queues it again with its existing buffer (Myalloc False). A header that is
+    ''' queued again already, or whose port was closed since, is left alone.
+    ''' </summary>
+    Private Sub RecycleHeader(ByVal Slot As Object)
+        Dim Num As Integer = Slot
+        If MidiAlloc = False Or (mHdrs(Num).hdr.dwFlags And MHDR_INQUEUE) <> 0 Then Exit Sub
+        If PassSysex Then MidiSendLong(mHdrData(Num).SyxData, mHdrs(Num).hdr.dwBytesRecorded)
+        SysExAdd(Num, False)  'recycle hdr
     End Sub
 
     Public Sub MidiErrIn(ByRef mOpt As String, ByRef retCode As Integer)
@@ -564,8 +577,13 @@ Module MidiInOut
         x = midiOutPrepareHeader(hMidiOut, hdr, sze)
         If x = 0 Then x = midiOutLongMsg(hMidiOut, hdr, sze)
         ' Unprepare runs even when prepare failed. The buffer is freed only after unprepare, never
-        ' while the header is still prepared.
+        ' while the header is still prepared: while the driver still plays it, unprepare reports
+        ' so and is tried again.
         y = midiOutUnprepareHeader(hMidiOut, hdr, sze)
+        Do While y = MIDIERR_STILLPLAYING
+            Sleep(1)
+            y = midiOutUnprepareHeader(hMidiOut, hdr, sze)
+        Loop
         GlobalFree(hdr.lpData)
 
     End Sub
@@ -585,6 +603,7 @@ Module MidiInOut
         InCount = 0
         LastCount = 0
         Array.Clear(InVector, 0, InVector.Length)
+        UiContext = System.Threading.SynchronizationContext.Current
         MoreData = 0
         ErrFlag = 0
         InSyx = 0
