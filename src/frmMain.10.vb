@@ -22,7 +22,8 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        If DataArray.Length < 2 Then
+        ' Byte 3 gives the model below, so a shorter file is an error.
+        If DataArray.Length < 4 Then
             MsgBox("File Error")
             Exit Sub
         End If
@@ -44,6 +45,8 @@ Partial Friend Class frmMain
                 Exit For
             End If
         Next
+        ' With no dot anywhere in the path the last part is shown whole.
+        If PositionOfFullStop = 0 Then IndexX = UBound(SplitFileNameArray) : PositionOfFullStop = Len(SplitFileNameArray(IndexX)) + 1
 
         ' InStr is 1-based, so taking PositionOfFullStop - 1 characters keeps the text before the
         ' first dot, e.g. "Demo" from "Demo.R00". "My.Song.R00" gives "My".
@@ -149,17 +152,18 @@ Partial Friend Class frmMain
         ' the F8 may have already been sent so wait for it to go to zero 
         TimeOut = 0
 
-        ' Both waits end once TimeOut reaches 500, but TimeOut is only reset to 0 in this method
-        ' and never advanced here. The first loop waits for the F8 counter label to read "0", so a
-        ' count left over from an earlier transfer is not mistaken for this one.
+        ' Both waits end once TimeOut reaches 500. TimeOut is only reset to 0 in this method and
+        ' advanced by Timer_Save_Timeout while DoEvents runs. The first loop waits for the F8
+        ' counter label to read "0", so a count left over from an earlier transfer is not mistaken
+        ' for this one.
         Do While Lbl_F8_Counter.Text <> "0" And TimeOut < 500
             Application.DoEvents()
         Loop
 
-        ' This second wait lasts until the F8 counter label reaches "15" or TimeOut hits the 500
-        ' limit. The progress bar follows TimeOut, and DoEvents keeps the form painting and
-        ' handling events meanwhile.
-        Do While Lbl_F8_Counter.Text < "15" And TimeOut < 500
+        ' This second wait lasts until the F8 counter label reaches 15, compared as a number, or
+        ' TimeOut hits the 500 limit. The progress bar follows TimeOut, and DoEvents keeps the
+        ' form painting and handling events meanwhile.
+        Do While Val(Lbl_F8_Counter.Text) < 15 And TimeOut < 500
             ProgressBar_Event.Value = TimeOut
             Application.DoEvents()
         Loop
@@ -226,6 +230,12 @@ Partial Friend Class frmMain
         End Try
 
         Try
+            ' A reply still on its way when the dialog closes is waited for, as the other
+            ' downloads do, until TimeOut reaches 500.
+            TimeOut = 0
+            Do While RegistrationArray(RegistrationArray.Length - 1) <> &HF7 And TimeOut < 500
+                Application.DoEvents()
+            Loop
             ' A file is written only when the received data's last byte is F7, the SysEx end byte.
             ' The ReDim above leaves a single 0 byte, so if nothing arrives the "didn't end with
             ' Hex F7" message is shown.
@@ -300,9 +310,10 @@ Partial Friend Class frmMain
             Lbl_Prompts.Visible = True
             Lbl_Prompts.Text = "Downloading ALL DATA - Please wait"
             ' This waits, with DoEvents keeping the form live, until the last byte of
-            ' RegistrationArray is F7, i.e. until the organ's FMP dump has ended. It has no
-            ' TimeOut limit.
-            Do While RegistrationArray(RegistrationArray.Length - 1) <> &HF7
+            ' RegistrationArray is F7, i.e. until the organ's FMP dump has ended, or until TimeOut
+            ' reaches 500, after which the checks below report that nothing was saved.
+            TimeOut = 0
+            Do While RegistrationArray(RegistrationArray.Length - 1) <> &HF7 And TimeOut < 500
                 Application.DoEvents()
             Loop
             Lbl_Prompts.Visible = False
@@ -339,7 +350,8 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        If DataArray.Length < 2 Then
+        ' Byte 3 gives the model below, so a shorter file is an error.
+        If DataArray.Length < 4 Then
             MsgBox("File Error")
             Exit Sub
         End If
@@ -359,6 +371,8 @@ Partial Friend Class frmMain
                 Exit For
             End If
         Next
+        ' With no dot anywhere in the path the last part is shown whole.
+        If PositionOfFullStop = 0 Then IndexX = UBound(SplitFileNameArray) : PositionOfFullStop = Len(SplitFileNameArray(IndexX)) + 1
 
         Lbl_FileName_Loaded.Text = Strings.Left(SplitFileNameArray(IndexX), (PositionOfFullStop - 1))
 
@@ -458,7 +472,7 @@ Partial Friend Class frmMain
             Application.DoEvents()
         Loop
 
-        Do While Lbl_F8_Counter.Text < "15" And TimeOut < 500
+        Do While Val(Lbl_F8_Counter.Text) < 15 And TimeOut < 500
             ProgressBar_Event.Value = TimeOut
             Application.DoEvents()
         Loop
@@ -534,7 +548,8 @@ Partial Friend Class frmMain
             Exit Sub
         End If
 
-        If DataArray.Length < 2 Then
+        ' Byte 3 gives the model below, so a shorter file is an error.
+        If DataArray.Length < 4 Then
             MsgBox("File Error")
             Exit Sub
         End If
@@ -554,6 +569,8 @@ Partial Friend Class frmMain
                 Exit For
             End If
         Next
+        ' With no dot anywhere in the path the last part is shown whole.
+        If PositionOfFullStop = 0 Then IndexX = UBound(SplitFileNameArray) : PositionOfFullStop = Len(SplitFileNameArray(IndexX)) + 1
 
         Lbl_FileName_Loaded.Text = Strings.Left(SplitFileNameArray(IndexX), (PositionOfFullStop - 1))
 

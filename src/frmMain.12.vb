@@ -94,6 +94,8 @@ Partial Class frmMain
                     punctuation = InStr(array(strItem), ".")
                     If punctuation > 0 Then Exit For
                 Next strItem
+                ' With no dot anywhere in the path the last part is shown whole.
+                If punctuation = 0 Then strItem = UBound(array) : punctuation = Len(array(strItem)) + 1
                 ' punctuation mark position = x so drop the '.' and the extension
                 Lbl_FileName_Loaded.Text = Microsoft.VisualBasic.Left(array(strItem), punctuation - 1)
                 ' end filename loaded
@@ -164,6 +166,7 @@ Partial Class frmMain
                 function_Txt = ""
                 control_Txt = ""
                 sustain_Txt = ""
+                memory_Txt = ""
                 ' The high nibble picks the message type and the low nibble the channel. The names
                 ' used are 0 Upper, 1 Lower, 2 Pedal, 14 KyBd Percussion and 15 Control.
                 Select Case (i And &HF0)
@@ -705,10 +708,10 @@ Partial Class frmMain
                         If CheckBox_Analyse_Fast.Checked = False Then
                             Dim start As Long
                             Dim y As Long
-                            start = Date.Now.TimeOfDay.Ticks
+                            start = Date.Now.Ticks
                             y = start + (Me.DataArray(m) * MTC)
                             While start < y
-                                start = Date.Now.TimeOfDay.Ticks
+                                start = Date.Now.Ticks
                                 Application.DoEvents()
                             End While
                         End If
@@ -822,7 +825,8 @@ Partial Class frmMain
             dlgSave.FileName = Lbl_FileName_Loaded.Text & ".txt"
             dlgSave.Filter = "Analiser Files|*.Txt|All Files|*.*"
             dlgSave.Title = "Save a File"
-            dlgSave.ShowDialog()
+            ' A cancelled dialog saves nothing, though FileName keeps the name offered.
+            If dlgSave.ShowDialog() <> DialogResult.OK Then Exit Try
             file_Name_and_folder_To_save = dlgSave.FileName
 
             If Analyse_Array.Length <> 0 Then

@@ -425,13 +425,13 @@ Partial Class frmMain
 
     ''' <summary>
     ''' Turns a note number into a five-character name. The index is 12 × (octave + 1) + pitch
-    ''' class, so 60 gives "C4   " and 69 gives "A4   ". Valid n is 0 to 125. Any other value,
-    ''' negative included, throws IndexOutOfRangeException to the caller, since nothing here catches
-    ''' it.
+    ''' class, so 60 gives "C4   " and 69 gives "A4   ". Valid n is 0 to 127, every MIDI note.
+    ''' Any other value, negative included, throws IndexOutOfRangeException to the caller, since
+    ''' nothing here catches it.
     ''' </summary>
     Function Get_Music_Note(ByRef n As Integer) As String
 
-        Dim strNote(125) As String
+        Dim strNote(127) As String
         Dim strHex As String = ""
 
         ' Names use flats only and are padded to five characters, so every result has the same
@@ -572,6 +572,8 @@ Partial Class frmMain
         strNote(123) = "Eb9  "
         strNote(124) = "E9   "
         strNote(125) = "F9   "
+        strNote(126) = "Gb9  "
+        strNote(127) = "G9   "
 
         strHex = strNote(n)
 

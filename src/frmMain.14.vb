@@ -150,7 +150,8 @@ Fileload:   For i = 0 To ListBox_Playlist.Items.Count - 1
                     '   Load R00 files and Load Reg
                     If RightFileExtension = ".R00" Then
                         DataArray = ReadFile(RightFileName)
-                        If DataArray.Length < 2 Then
+                        ' Byte 3 gives the model below, so a shorter file is an error.
+                        If DataArray.Length < 4 Then
                             MsgBox("File Error")
                             GoTo Next_file
                         End If
@@ -250,7 +251,7 @@ Fileload:   For i = 0 To ListBox_Playlist.Items.Count - 1
                                 Application.DoEvents()
                             Loop
 
-                            Do While Lbl_F8_Counter.Text < "15" And TimeOut < 500   ' Flash Selected Registration Number for length of time
+                            Do While Val(Lbl_F8_Counter.Text) < 15 And TimeOut < 500   ' Flash Selected Registration Number for length of time
                                 ProgressBar_Event.Value = TimeOut
                                 Trace.WriteLine(" TimeOut = " & TimeOut)
                                 Application.DoEvents()
@@ -260,7 +261,7 @@ Fileload:   For i = 0 To ListBox_Playlist.Items.Count - 1
                             Lbl_Prompts.Visible = False
                             Btn_Pause.Enabled = True
                             Btn_Next.Enabled = True
-                            If TimeOut >= 700 Then
+                            If TimeOut >= 500 Then
                                 MsgBox(" R00 file failed to load correctly" & vbCrLf &
                                        " Check that you have got the MIDI" & vbCrLf &
                                        " connected and the organ turned on.")

@@ -38,9 +38,8 @@ Partial Class frmMain
             Lbl_Data_Msg_Size.Text = CStr(RegistrationArray.Length - 1)
 
             HexString = "F0 43 70 70 11 F7"
-            ' The request goes out before the dialog opens, so the reply has only the time the
-            ' dialog is open to arrive. The F7 check below runs as soon as it closes, with no
-            ' further wait.
+            ' The request goes out before the dialog opens, so the reply can arrive while the
+            ' dialog is open. What is still on its way when it closes is waited for below.
             Send_Long_Midi_Msg(HexString)
 
             saveFileDialog1.Filter = "Reg Files|*.REG|All Files|*.*"
@@ -54,6 +53,11 @@ Partial Class frmMain
         End Try
 
         Try
+            ' Waits for the reply's closing F7 as the other downloads do, until TimeOut reaches 500.
+            TimeOut = 0
+            Do While RegistrationArray(RegistrationArray.Length - 1) <> &HF7 And TimeOut < 500
+                Application.DoEvents()
+            Loop
             'Check to see if the sysex array is not empty and the last value in the array is a hex F7, then save to file.
             If RegistrationArray.Length <> 0 And RegistrationArray(RegistrationArray.Length - 1) = &HF7 Then
 
@@ -374,7 +378,7 @@ Partial Class frmMain
 
     Private Sub TimerF8_Tick(sender As System.Object, e As System.EventArgs) Handles Timer_F8.Tick
         'This timer shows the number of F8 (MIDI clock) messages counted since the last tick.
-        'The F8 messages are counted by the MIDI input callback, independently of this timer.
+        'The F8 messages are counted by Timer1_Tick as it drains the MIDI input, on this same thread.
         'The MIDI clock runs at 24 F8 pulses per Quarter note.
         'Once the count is read, clear it and wait until the next tick.
 

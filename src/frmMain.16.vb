@@ -258,7 +258,7 @@ ReLoad_Music:
                                 Application.DoEvents()
                             Loop
 
-                            Do Until Lbl_F8_Counter.Text >= "15" Or TimeOut >= 500
+                            Do Until Val(Lbl_F8_Counter.Text) >= 15 Or TimeOut >= 500
                                 ProgressBar_Event.Value = TimeOut
                                 Trace.WriteLine(" TimeOut = " & TimeOut)
                                 Application.DoEvents()
@@ -270,7 +270,7 @@ ReLoad_Music:
                             Btn_Repeat.Enabled = True
 
                             ' Indicate an error and get the user to take corrective action 
-                            If TimeOut >= 700 Then
+                            If TimeOut >= 500 Then
                                 MsgBox(" R00 file failed to load correctly" & vbCrLf & _
                                         " Check that you have got the MIDI" & vbCrLf & _
                                         " connected and the organ turned on.")
@@ -492,10 +492,10 @@ ReLoad_Music:
         Dim Note As Byte = &H24
         Dim Vol As Byte = 64
 
-        MidiInOut.MidiSendShort("CE" & Channel)
-        MidiInOut.MidiSendShort("CE" & Channel)
-        MidiInOut.MidiSendShort("CE" & Channel)
-        MidiInOut.MidiSendShort("CE" & Channel)
+        MidiInOut.MidiSendShort("C0" & Hex(Channel).PadLeft(2, "0"))
+        MidiInOut.MidiSendShort("C1" & Hex(Channel).PadLeft(2, "0"))
+        MidiInOut.MidiSendShort("C2" & Hex(Channel).PadLeft(2, "0"))
+        MidiInOut.MidiSendShort("CF" & Hex(Channel).PadLeft(2, "0"))
 
         Do
             Note = 0
@@ -522,7 +522,7 @@ Next_Note:
             Note = Convert.ToByte(i)
             ' Note 97 is never sent, so each sweep covers 97 notes.
             If Note < 97 Then GoTo Next_Note
-            i = Convert.ToInt32(Cmd)
+            i = Convert.ToInt32(Channel)
             i += 1
             Channel = Convert.ToByte(i)
             If Channel >= 17 Then
@@ -703,17 +703,18 @@ Next_Cmd_for_Drum:
 
         Do
 
-            MidiInOut.MidiSendShort("C0" & Channel)
-            MidiInOut.MidiSendShort("C1" & Channel)
-            MidiInOut.MidiSendShort("C2" & Channel)
-            MidiInOut.MidiSendShort("CF" & Channel)
+            ' Two hex digits each, so 10 goes out as 0A.
+            MidiInOut.MidiSendShort("C0" & Hex(Channel).PadLeft(2, "0"))
+            MidiInOut.MidiSendShort("C1" & Hex(Channel).PadLeft(2, "0"))
+            MidiInOut.MidiSendShort("C2" & Hex(Channel).PadLeft(2, "0"))
+            MidiInOut.MidiSendShort("CF" & Hex(Channel).PadLeft(2, "0"))
             Btn_Channel_Test.BackColor = Color.Tomato
             If Btn_Stop_Test.BackColor = Color.Tomato Then 'the stop test button has been pressed while this channel was waiting the 5 secs
                 Exit Do
             End If
             Message = Hex(Cmd).PadLeft(2, "0") & Hex(Note).PadLeft(2, "0") & Hex(Vol).PadLeft(2, "0")
             MidiInOut.MidiSendShort(Message)
-            Btn_Channel_Test.Text = Cmd.ToString("X2")
+            Btn_Channel_Test.Text = Channel.ToString("X2")
 
             For i = 1 To 100
                 Application.DoEvents()

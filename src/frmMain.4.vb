@@ -22,8 +22,9 @@ Partial Friend Class frmMain
 
 
     Private Sub ResetMidiPlaybackTiming()
-        ' Asks Windows for 1 ms timer resolution so that Thread.Sleep(1) sleeps close to 1 ms.
-        timeBeginPeriod(1)
+        ' Asks Windows for 1 ms timer resolution so that Thread.Sleep(1) sleeps close to 1 ms. It is
+        ' asked once, on the first reset, and holds for the rest of the program.
+        If MidiTimingClock Is Nothing Then timeBeginPeriod(1)
         MidiTimingClock = Stopwatch.StartNew()
         MidiNextDueMs = 0
     End Sub
@@ -142,6 +143,7 @@ Partial Friend Class frmMain
             ' Files shorter than 2 bytes are rejected before sending.
             If EVT_Array.Length < 2 Then
                 MsgBox("File Error")
+                Btn_Send_Raw_Midi.BackColor = Color.NavajoWhite
                 Exit Sub
             End If
             MidiInOut.MidiSendLong(EVT_Array, EVT_Array.Length - 1)

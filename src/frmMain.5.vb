@@ -121,7 +121,7 @@ Partial Friend Class frmMain
             Btn_Save_Midi_In.Visible = False
             Btn_Send_Raw_Midi.Visible = False
             Btn_Reset.Visible = False
-            Btn_Cmd_Test.Visible = True
+            Btn_Cmd_Test.Visible = False
 
             Label9.Visible = False
             Btn_Channel_Test.Visible = False
@@ -236,6 +236,7 @@ Partial Friend Class frmMain
 
             Dim MsgStr As String = ""
             Dim Nibble As Byte
+            InMsgStr = ""
 
 
             '**********************************************************************

@@ -7,8 +7,8 @@ Partial Friend Class frmMain
         Dim i As Integer
         Dim Send_Cmd_String As String
         i = Cbo_HS8_to_Send_Msgs.SelectedIndex
-        ' SelectedIndex is -1 when nothing is chosen; the table lookup below then indexes outside
-        ' the array, and this handler has no Try to catch it.
+        ' SelectedIndex is -1 when nothing is chosen, as after typing in the box: nothing is sent.
+        If i < 0 Then Exit Sub
         Lbl_Send_Cmd_No.Text = Cbo_HS8_to_Send_Msgs.SelectedIndex
         Send_Cmd_String = Get_Bulk_dump_Send_Cmd_Str(i)
         Send_Long_Midi_Msg(Send_Cmd_String)
@@ -24,18 +24,13 @@ Partial Friend Class frmMain
             Lbl_Rec_Cmd_No.Text = Cbo_HS8_to_Rec_Msgs.SelectedIndex
             Send_Cmd_String = Get_Bulk_dump_Rec_Cmd_Str(i)
             Dim BulkStringReceiveCmd As String = hexListToString(Send_Cmd_String)
-            ' The new upper bound is old length plus command length minus 2, so the array grows by
-            ' the command length minus one. Example: after a clear, the length is 1; a 6-byte
-            ' command gives upper bound 1 + 6 - 2 = 5, exactly 6 elements. If RegistrationArray is
-            ' Nothing, reading Length throws and the Catch shows the message.
-            ReDim Preserve RegistrationArray(RegistrationArray.Length + BulkStringReceiveCmd.Length - 2)
+            ' The array is made exactly as long as the command, e.g. 6 elements for a 6-byte
+            ' command, however often the button is pressed and whatever was received before.
+            ReDim RegistrationArray(BulkStringReceiveCmd.Length - 1)
             For j = 0 To BulkStringReceiveCmd.Length - 1
-                ' Command bytes overwrite the array from index 0; elements past the command keep
-                ' their earlier values.
                 RegistrationArray(j) = CByte(Asc(Mid(BulkStringReceiveCmd, j + 1, 1)))
             Next
-            ' The whole array length is passed, so any bytes already stored beyond the command are
-            ' sent along with it.
+            ' The whole array length is passed, which is the command and nothing more.
             MidiSendLong(RegistrationArray, RegistrationArray.Length) 'Send data
         Catch ex As Exception
             MsgBox(" Error in Req to Rec Sub " & ex.Message)
@@ -46,6 +41,8 @@ Partial Friend Class frmMain
         Dim i As Integer
         Dim Send_Cmd_String As String
         i = Cbo_Send_Btn_Msg.SelectedIndex
+        ' Nothing is sent while no entry is chosen (SelectedIndex -1).
+        If i < 0 Then Exit Sub
         Lbl_Btn_Cmd_No.Text = Cbo_Send_Btn_Msg.SelectedIndex
         Send_Cmd_String = Get_Music_Button_Send_Cmd_Str(i)
         Send_Long_Midi_Msg(Send_Cmd_String)
@@ -576,15 +573,16 @@ Partial Friend Class frmMain
         Try
             Lbl_Prompts.Visible = True
             Lbl_Prompts.Text = "Downloading ALL DATA - Please wait"
-            ' This loop only ends once the last element of RegistrationArray is F7, which this
-            ' method never writes. It therefore depends on code run during DoEvents to fill the
-            ' array with the dump. There is no timeout: if no F7 arrives, the loop keeps spinning
-            ' while the form stays responsive.
-            Do Until RegistrationArray(RegistrationArray.Length - 1) = &HF7
+            ' This loop ends once the last element of RegistrationArray is F7, which this method
+            ' never writes. It therefore depends on code run during DoEvents to fill the array
+            ' with the dump. If no F7 arrives, it ends once TimeOut reaches 500, as the other
+            ' downloads do, and the checks below report that nothing was saved.
+            TimeOut = 0
+            Do Until RegistrationArray(RegistrationArray.Length - 1) = &HF7 Or TimeOut >= 500
                 Application.DoEvents() ' Continue to look for end EOF of transmittion - F7
             Loop
             Lbl_Prompts.Visible = False
-            ' Once the wait loop has exited, the last byte is F7, so this first branch is the one
+            ' Unless the wait timed out, the last byte is F7, so this first branch is the one
             ' normally taken.
             If RegistrationArray.Length <> 0 And RegistrationArray(RegistrationArray.Length - 1) = &HF7 Then
                 FileStreamSave = New FileStream(FileNm, System.IO.FileMode.Create)

@@ -10,7 +10,9 @@ Partial Friend Class frmMain
 
     ''' <summary>
     ''' Prepends a fixed header to EVT_Array, appends an end byte and writes the result to a chosen
-    ''' file. EVT_Array must already exist, because the resizing runs outside the Try blocks.
+    ''' file, then puts EVT_Array back as it was, so that saving again, or after a cancelled
+    ''' dialog, writes the same file. EVT_Array must already exist, because the resizing runs
+    ''' outside the Try blocks.
     ''' </summary>
     Private Sub Btn_Save_EVT_File_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Save_EVT_File.Click
         Dim Data_out As String = ""
@@ -38,6 +40,7 @@ Partial Friend Class frmMain
         strRegistration(15) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
         strRegistration(16) = "f1 00"
 
+        Dim Recorded() As Byte = EVT_Array.Clone()
         Data_out = ""
         For x = 0 To 16
             Data_out = Data_out & hexListToString(strRegistration(x))
@@ -84,6 +87,7 @@ Partial Friend Class frmMain
         Catch ex As Exception
             MsgBox("No File Name or No Data to save " & vbCrLf & ex.Message)
         End Try
+        EVT_Array = Recorded
 
     End Sub
 
@@ -156,10 +160,12 @@ Partial Friend Class frmMain
                 End If
             Case Else
 
+                ' The playing call, which this click interrupted through DoEvents, sees the colour
+                ' at its next byte and stops, sending the closing messages itself.
                 Btn_Play_EVT_File.BackColor = Color.NavajoWhite
                 Btn_Play_EVT_File.Text = "Event"
                 Midi_Startup.Btn_Close_Midi.Enabled = True
-                Exit Select
+                Exit Sub
         End Select
 
 ' Repeat jumps back here, so the two startup messages are resent and the same DataArray replays
@@ -362,7 +368,7 @@ Reset_Nbr_Hits:
                         If Cnt_a < DataArray.Length - 1 Then
                             Cnt_a = Cnt_a + 2
                         End If
-                        Txt_Long_Midi_Msgs.Text = "Addr = " & Txt_Long_Midi_Msgs.Text & Hex(byt_MSB).PadLeft(2, "0") & Hex(byt_Upper_Mid).PadLeft(2, "0") & Hex(byt_Lower_Mid).PadLeft(2, "0") & " " & "Data = " & ctSend & vbCrLf
+                        Txt_Long_Midi_Msgs.Text = Txt_Long_Midi_Msgs.Text & "Addr = " & Hex(byt_MSB).PadLeft(2, "0") & Hex(byt_Upper_Mid).PadLeft(2, "0") & Hex(byt_Lower_Mid).PadLeft(2, "0") & " " & "Data = " & ctSend & vbCrLf
 
                     Case &HF8 'Timing Clock
                     Case &HFA 'Start

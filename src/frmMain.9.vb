@@ -83,9 +83,11 @@ Partial Class frmMain
             Btn_Load_REG_Data.Enabled = False
 
         Else
+            ' The playing call, which this click interrupted through DoEvents, sees the colour at
+            ' its next byte and stops, sending the end message itself.
             Btn_Load_R00_and_Event.BackColor = Color.NavajoWhite
             Btn_Load_R00_and_Event.Text = "Load Rego and Play Event"
-            GoTo End_Load_and_Play
+            Exit Sub
         End If
 
 
@@ -110,13 +112,16 @@ Partial Class frmMain
 
             End If
         Next
+        ' With no dot anywhere in the path the last part is shown whole.
+        If InDot = 0 Then FN_Count = UBound(FileNameArray) : InDot = Len(FileNameArray(FN_Count)) + 1
         ' InDot marks the first dot in the last path part that has one, so "C:\Songs\Waltz.R00"
         ' gives "Waltz" and "My.Waltz.R00" gives "My".
         Lbl_FileName_Loaded.Text = Microsoft.VisualBasic.Left(FileNameArray(FN_Count), InDot - 1)    'Extract filename to load
 
         ' ############### READ FILE for R00 data to be send from DataArray .R00 #########################################
         DataArray = ReadFile(Loaded_File)              'Read File Sub routine to load .R00
-        If DataArray.Length < 2 Then
+        ' Byte 3 gives the model below, so a shorter file is an error.
+        If DataArray.Length < 4 Then
             MsgBox("File Error")
             GoTo Exit_Load_and_Play
         End If
@@ -199,10 +204,8 @@ Partial Class frmMain
                 Application.DoEvents()
             Loop
 
-            ' Both sides are strings, so this is a text comparison that follows character order:
-            ' "10" to "14" are less than "15", but "2" to "9" are not, and any of those ends the
-            ' wait as well.
-            Do While Lbl_F8_Counter.Text < "15" And TimeOut < 700
+            ' The label's text is compared as a number, so "2" to "9" keep the wait going.
+            Do While Val(Lbl_F8_Counter.Text) < 15 And TimeOut < 700
                 ProgressBar_Event.Value = TimeOut
                 Trace.WriteLine(" TimeOut = " & TimeOut)
                 Application.DoEvents()
@@ -485,12 +488,12 @@ Load_and_Play:
             MsgBox(" Error in Load R00 and Event Sub " & vbNewLine & " Possible a corupt file or no EOF data" & vbNewLine & ex.Message)
         End Try
 ' Every exit path, including a cancelled dialog or a failed model check, comes here and sends the
-' end message.
+' end message; a Stop click leaves that to the play it stops.
 Exit_Load_and_Play:
         Send_Long_Midi_Msg("F0 43 70 70 70 02 F7")    'End R00
-        ' Repeat goes back to Load_and_Play with the EVT data already in DataArray. The
-        ' registration is not sent again.
-        If Btn_Repeat.BackColor = Color.DarkOrange Then
+        ' Repeat goes back to Load_and_Play with the EVT data already in DataArray, unless the
+        ' user stopped the play. The registration is not sent again.
+        If Btn_Repeat.BackColor = Color.DarkOrange And Btn_Load_R00_and_Event.BackColor <> Color.NavajoWhite Then
             GoTo Load_and_Play
         End If
         Btn_Repeat.BackColor = Color.NavajoWhite

@@ -36,6 +36,41 @@ Public Class FileJobTests
         Organ.Reactions("F0 43 70 70 20 F7") = Sub() Organ.Silence(3000)
     End Sub
 
+    ''' <summary>
+    ''' Clicks a load button while the organ takes in the dump as in OrganLoads, but its clock then
+    ''' comes back at a few a second, below the 15 the loads wait for.
+    ''' </summary>
+    Private Shared Sub LoadSlowly(load As Button, file As String, said As List(Of String))
+        Organ.Reactions("F0 43 70 70 20 F7") = Sub()
+                                                  Organ.ClockEvery = 10
+                                                  Organ.Silence(3000)
+                                              End Sub
+        Try
+            Using Ui.User(said, {file})
+                load.PerformClick()
+            End Using
+        Finally
+            Organ.ClockEvery = 1
+        End Try
+    End Sub
+
+    ''' <summary>A new empty folder with no dot anywhere in its path, for files with no extension.</summary>
+    Private Shared Function Plain() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "velvatro" & Guid.NewGuid().ToString("N"))).FullName
+    End Function
+
+    ''' <summary>
+    ''' Clicks a save button while the organ sends nothing back. The save must give up by itself;
+    ''' should it still wait after a minute, the dump is sent, so that a save that never gives up
+    ''' fails the test instead of holding it.
+    ''' </summary>
+    Private Shared Sub SaveUnanswered(save As Button, file As String, said As List(Of String))
+        Dim late = Stopwatch.StartNew()
+        Using answers = Ui.User(said, {file}), rescue = Ui.Steps((Function() late.Elapsed.TotalSeconds > 60, Sub() Organ.Send(Dump)))
+            save.PerformClick()
+        End Using
+    End Sub
+
     <Fact>
     Sub SaveAndLoadAllRam()
         Ui.Run(Sub()
@@ -67,6 +102,20 @@ Public Class FileJobTests
                    End Using
                    Assert.StartsWith(" This file is for the Yamaha Electone HS6", said.Single())
                    Assert.DoesNotContain("F0 43 70 70 20 F7", Organ.Sent())
+                   ' A file with no extension, in a path with no dot, is named whole; the load is
+                   ' reported failed while the organ's clock stays below 15 a second.
+                   Dim bare = Plain()
+                   File.WriteAllBytes(bare & "/song", Bytes(Dump))
+                   said.Clear()
+                   LoadSlowly(f.Btn_Load_R00_All_Ram, bare & "/song", said)
+                   Assert.Equal("song", f.Lbl_FileName_Loaded.Text)
+                   Assert.StartsWith(" R00 file failed to load correctly", said.Single())
+                   ' With no answer from the organ, the save gives up and says so.
+                   said.Clear()
+                   Organ.Reactions.Clear()
+                   SaveUnanswered(f.Btn_Save_R00_All_Ram, dir & "/none.R00", said)
+                   Assert.Equal(" File NOT SAVED as file didn't end with Hex F7", said.Single())
+                   Assert.False(File.Exists(dir & "/none.R00"))
                End Sub)
     End Sub
 
@@ -111,6 +160,25 @@ Public Class FileJobTests
                    End Using
                    MainScreenTests.Expect("F0 43 70 70 21 F7", "F0 43 70 19 31 32", "C0 00", "C1 00", "C2 00", "CF 00")
                    Assert.Equal(" REG file sent to HS8 OK", said.Last())
+                   ' Files with no extension, in a path with no dot, are named whole; the FMP load is
+                   ' reported failed while the organ's clock stays below 15 a second.
+                   Dim bare = Plain()
+                   File.Copy(dir & "/a.REG", bare & "/reg")
+                   File.Copy(dir & "/a.FMP", bare & "/fmp")
+                   said.Clear()
+                   Using Ui.User(said, {bare & "/reg"})
+                       f.Btn_Load_REG_Data.PerformClick()
+                   End Using
+                   Assert.Equal("reg", f.Lbl_FileName_Loaded.Text)
+                   LoadSlowly(f.Btn_Load_FMP_File, bare & "/fmp", said)
+                   Assert.Equal("fmp", f.Lbl_FileName_Loaded.Text)
+                   Assert.StartsWith(" R00 file failed to load correctly", said.Last())
+                   ' With no answer from the organ, the FMP save gives up and says so.
+                   said.Clear()
+                   Organ.Reactions.Clear()
+                   SaveUnanswered(f.Btn_Save_FMP_File, dir & "/none.FMP", said)
+                   Assert.Equal(" File NOT SAVED as file didn't end with Hex F7", said.Single())
+                   Assert.False(File.Exists(dir & "/none.FMP"))
                End Sub)
     End Sub
 
@@ -176,6 +244,10 @@ Public Class FileJobTests
                        f.Btn_Save_EVT_File.PerformClick()
                    End Using
                    Assert.Equal(Evt(""), File.ReadAllBytes(dir & "/empty.EVT"))
+                   Using Ui.User(said, {dir & "/again.EVT"}) ' saved again, the same file
+                       f.Btn_Save_EVT_File.PerformClick()
+                   End Using
+                   Assert.Equal(Evt(""), File.ReadAllBytes(dir & "/again.EVT"))
                    File.WriteAllBytes(dir & "/tune.EVT", Evt("C0 03 90 3C 40 F3 14 80 3C 00 F0 43 70 70 78 03 00 F7"))
                    Organ.Forget()
                    Using Ui.User(said, {dir & "/tune.EVT"})
@@ -212,6 +284,21 @@ Public Class FileJobTests
                    Assert.Equal(Color.NavajoWhite, f.Btn_Load_R00_and_Event.BackColor)
                    ' The bar marker asks the clock resync timer for one F8.
                    Ui.WaitFor(Function() Organ.Sent().Skip(sent.IndexOf("F0 43 70 70 78 03 00 F7")).Contains("F8"), "the resync clock")
+                   ' Stopped while Repeat is on, the play ends once and starts nothing again.
+                   Organ.Forget()
+                   Using answers = Ui.User(said, {dir & "/song.R00"}),
+                         steps = Ui.Steps((Function() played(1), Sub() f.Btn_Repeat.PerformClick()),
+                                          (Function() True, Sub() f.Btn_Load_R00_and_Event.PerformClick()))
+                       f.Btn_Load_R00_and_Event.PerformClick()
+                   End Using
+                   sent = Organ.Sent()
+                   Assert.Equal(1, sent.LongCount(Function(l) l = "F0 43 73 01 03 F7"))
+                   Assert.Equal(1, sent.LongCount(Function(l) l = "F0 43 70 70 70 02 F7"))
+                   Assert.Equal(Color.NavajoWhite, f.Btn_Repeat.BackColor)
+                   ' The load is reported failed while the organ's clock stays below 15 a second.
+                   said.Clear()
+                   LoadSlowly(f.Btn_Load_R00_and_Event, dir & "/song.R00", said)
+                   Assert.StartsWith(" R00 file failed to load correctly", said.Single())
                End Sub)
     End Sub
 
@@ -297,6 +384,12 @@ Public Class FileJobTests
                    Assert.Equal(2, sent.LongCount(Function(l) l = "F0 43 70 72 41 60 01 F7"))
                    Assert.Equal(Color.Chartreuse, f.Btn_FMP_Start.BackColor)
                    Assert.Equal(Color.NavajoWhite, f.Btn_FMP_List_Play.BackColor)
+                   ' The load is reported failed while the organ's clock stays below 15 a second.
+                   Dim one = Ui.Folder()
+                   File.Copy(dir & "/one.FMP", one & "/one.FMP")
+                   Organ.Reactions("F0 43 70 72 41 60 01 F7") = Sub() Organ.Send("F0 43 70 72 41 60 00 F7")
+                   LoadSlowly(f.Btn_FMP_List_Play, one & "/one.FMP", said)
+                   Assert.StartsWith(" R00 file failed to load correctly", said.Single())
                End Sub)
     End Sub
 
@@ -314,6 +407,29 @@ Public Class FileJobTests
                    Assert.Contains("Notes turned On = 1 Notes turned off = 1", report)
                    Assert.Contains(" File saved OK", said)
                    Ui.WaitFor(Function() File.ReadAllText(Ui.Opened).Contains(dir & "/tune.txt"), "the report opened")
+                   ' A file with no extension, in a path with no dot, is named whole; cancelling the
+                   ' save dialog after Yes saves nothing, not even under the name it offered.
+                   Dim bare = Plain()
+                   File.Copy(dir & "/tune.EVT", bare & "/tune")
+                   said.Clear()
+                   Dim dialogs = 0
+                   Using Ui.Answer(Sub(box)
+                                       If box.GetType().Name <> "DialogForm" Then
+                                           said.Add(Ui.MessageOf(box))
+                                           Ui.ClickButton(box, "OK", "Yes")
+                                       ElseIf dialogs = 0 Then
+                                           dialogs += 1
+                                           Ui.All(Of ComboBox)(box).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = bare & "/tune"
+                                           Ui.ClickButton(box, "Open")
+                                       Else
+                                           Ui.ClickButton(box, "Cancel")
+                                       End If
+                                   End Sub)
+                       f.Btn_Event_Analyse.PerformClick()
+                   End Using
+                   Assert.Equal("tune", f.Lbl_FileName_Loaded.Text)
+                   Assert.DoesNotContain(" File saved OK", said)
+                   Assert.False(File.Exists("tune.txt"))
                End Sub)
     End Sub
 

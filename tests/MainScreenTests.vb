@@ -147,6 +147,13 @@ Public Class MainScreenTests
                    f.Cbo_Send_Btn_Msg.SelectedIndex = 0
                    f.Btn_Send_Btn_Data_to_HS8.PerformClick()
                    Expect("F0 43 70 72 41 1B 7F F7")
+                   ' Pressed again, a receive command goes out alone; with nothing chosen, nothing goes.
+                   f.Btn_HS8_to_Rec_Data.PerformClick()
+                   Expect("F0 43 73 01 02 F7")
+                   f.Cbo_HS8_to_Send_Msgs.SelectedIndex = -1
+                   f.Btn_HS8_to_Send_Data.PerformClick()
+                   f.Cbo_Send_Btn_Msg.SelectedIndex = -1
+                   f.Btn_Send_Btn_Data_to_HS8.PerformClick()
                    f.Btn_Reset.PerformClick()
                    Expect("FF")
                    Using Ui.Answer(Sub(box)
@@ -188,7 +195,7 @@ Public Class MainScreenTests
     Sub TestButtonsRunUntilStopped()
         Ui.Run(Sub()
                    Dim f = Main(testingPanel:=True)
-                   Dim runs = {(f.Btn_Note_Test, "90 00 40"), (f.Btn_Cmd_Test, "90 3C 40"), (f.Btn_Drum_Test, "9E 3C 40"), (f.Btn_Channel_Test, "90 24 40")}
+                   Dim runs = {(f.Btn_Note_Test, "90 00 40"), (f.Btn_Cmd_Test, "90 3C 40"), (f.Btn_Drum_Test, "9E 3C 40"), (f.Btn_Channel_Test, "CF 0A")}
                    For Each job In runs
                        Organ.Forget()
                        Dim stopper As New Timer With {.Interval = 20}
@@ -198,6 +205,7 @@ Public Class MainScreenTests
                        stopper.Start()
                        job.Item1.PerformClick()
                        stopper.Dispose()
+                       Assert.Contains(job.Item2, Organ.Sent()) ' the channel test's program 10 goes out as 0A
                        Assert.Equal(Color.LimeGreen, f.Btn_Stop_Test.BackColor)
                        Assert.Equal(Color.LimeGreen, job.Item1.BackColor)
                        Assert.Equal({"B1 7B 00", "B2 7B 00", "B3 7B 00", "BF 7B 00", "FC"}, Organ.Sent().Skip(Organ.Sent().Count - 5))

@@ -44,7 +44,8 @@ Friend Module Ui
                              done.Set()
                          End Try
                      End Sub)
-            done.Wait()
+            ' A job that never returns fails its test instead of holding up the run.
+            If Not done.Wait(TimeSpan.FromMinutes(5)) Then Throw New TimeoutException("the program did not return within five minutes")
         End Using
         If failure IsNot Nothing Then Throw New Xunit.Sdk.XunitException(failure.ToString())
     End Sub
@@ -174,6 +175,8 @@ Friend Module Organ
     Public AnswerModel As Boolean = True
     Public Identity As String = "F0 43 70 19 00 F7" ' an HS8
     Public Clock As Boolean = True
+    ''' <summary>The clock goes out once every so many rounds: 1 is the organ's own rate.</summary>
+    Public ClockEvery As Integer = 1
     Private Mark As Long
 
     Sub Init()
@@ -189,7 +192,7 @@ Friend Module Organ
     Public ReadOnly Reactions As New Dictionary(Of String, Action)
 
     Private Sub Play()
-        Dim heard As Long = 0
+        Dim heard As Long = 0, rounds As Long = 0
         Do
             Thread.Sleep(20)
             Dim lines = ReadOut(heard)
@@ -201,7 +204,8 @@ Friend Module Organ
                 Dim react As Action = Nothing
                 If Reactions.TryGetValue(line, react) Then react()
             Next
-            If Clock Then Send("F8")
+            rounds += 1
+            If Clock And rounds Mod ClockEvery = 0 Then Send("F8")
         Loop
     End Sub
 
