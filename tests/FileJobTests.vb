@@ -54,11 +54,6 @@ Public Class FileJobTests
         End Try
     End Sub
 
-    ''' <summary>A new empty folder with no dot anywhere in its path, for files with no extension.</summary>
-    Private Shared Function Plain() As String
-        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "velvatro" & Guid.NewGuid().ToString("N"))).FullName
-    End Function
-
     ''' <summary>
     ''' Clicks a save button while the organ sends nothing back. The save must give up by itself;
     ''' should it still wait after a minute, the dump is sent, so that a save that never gives up
@@ -104,7 +99,7 @@ Public Class FileJobTests
                    Assert.DoesNotContain("F0 43 70 70 20 F7", Organ.Sent())
                    ' A file with no extension, in a path with no dot, is named whole; the load is
                    ' reported failed while the organ's clock stays below 15 a second.
-                   Dim bare = Plain()
+                   Dim bare = Ui.Folder() ' where no song.R00 stands for the dialog to add its extension
                    File.WriteAllBytes(bare & "/song", Bytes(Dump))
                    said.Clear()
                    LoadSlowly(f.Btn_Load_R00_All_Ram, bare & "/song", said)
@@ -162,7 +157,7 @@ Public Class FileJobTests
                    Assert.Equal(" REG file sent to HS8 OK", said.Last())
                    ' Files with no extension, in a path with no dot, are named whole; the FMP load is
                    ' reported failed while the organ's clock stays below 15 a second.
-                   Dim bare = Plain()
+                   Dim bare = Ui.Folder()
                    File.Copy(dir & "/a.REG", bare & "/reg")
                    File.Copy(dir & "/a.FMP", bare & "/fmp")
                    said.Clear()
@@ -409,7 +404,7 @@ Public Class FileJobTests
                    Ui.WaitFor(Function() File.ReadAllText(Ui.Opened).Contains(dir & "/tune.txt"), "the report opened")
                    ' A file with no extension, in a path with no dot, is named whole; cancelling the
                    ' save dialog after Yes saves nothing, not even under the name it offered.
-                   Dim bare = Plain()
+                   Dim bare = Ui.Folder()
                    File.Copy(dir & "/tune.EVT", bare & "/tune")
                    said.Clear()
                    Dim dialogs = 0

@@ -134,9 +134,9 @@ Friend Module Ui
         Return t
     End Function
 
-    ''' <summary>A new empty folder for a test's files.</summary>
+    ''' <summary>A new empty folder for a test's files, with no dot in its name, so that a file with no extension has none in its path.</summary>
     Function Folder() As String
-        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim dir = Path.Combine(Path.GetTempPath(), "velvatro" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Return dir
     End Function
