@@ -137,7 +137,7 @@ Module MidiInOut
     HdrCount As Integer, SaveCount As Integer
     Public MidiAlloc As Boolean, PassSysex As Boolean, TrackMidi As Boolean
 
-    Private zhandle As GCHandle
+    Private mHdrsHandle As GCHandle
     ''' <summary>
     ''' The UI thread that opened the ports. The input callback hands it the headers to recycle.
     ''' </summary>
@@ -657,7 +657,7 @@ Module MidiInOut
                 ' address of each mHdrs element. If the array moved, the driver would write to
                 ' stale memory. MidiAlloc prevents a second pin and a second allocation on reopen,
                 ' and CloseMidiPort frees the handle.
-                zhandle = GCHandle.Alloc(mHdrs, GCHandleType.Pinned)
+                mHdrsHandle = GCHandle.Alloc(mHdrs, GCHandleType.Pinned)
 
                 For i = 0 To NUMHDRS
                     SysExAdd(i, True)   'note maybe Myalloc unnecessary since buffers created at opening port.
@@ -707,7 +707,7 @@ Module MidiInOut
                     End If
                     retPointer = GlobalFree(mHdrs(i).ptr)
                 Next
-                zhandle.Free()
+                mHdrsHandle.Free()
                 MidiAlloc = False
 
             End If

@@ -48,7 +48,7 @@ Public Class Midi_Startup
         Me.Left = CInt(formLeft)
         Me.Top = CInt(formTop)
 
-        Dim E_FileBuf2 As String
+        Dim Model_Request_Msg As String
         Dim LASTHDR As Integer
 
         ' Detect the windows version and assign appropriate size to MIDI variables
@@ -107,8 +107,8 @@ Public Class Midi_Startup
         SetMidiDevice() ' Locate Electone Midi ports
         If MidiOpenIn = True And MidiOpenOut = True Then
             Btn_Midi_Ports_Rescan.Visible = False
-            E_FileBuf2 = "F0 43 70 70 30 F7" 'Request model number
-            Send_Long_Midi_Msg(E_FileBuf2)
+            Model_Request_Msg = "F0 43 70 70 30 F7" 'Request model number
+            Send_Long_Midi_Msg(Model_Request_Msg)
             TimeOut = 0
             ' This loop ends only because DoEvents lets Timer_Save_Timeout tick. Without DoEvents,
             ' TimeOut never grows and the form hangs. During the wait, the model reply must fill
@@ -154,10 +154,10 @@ Public Class Midi_Startup
     Sub Open_Midi_Ports()
         OpenMidiPort()
         ' Get a model number
-        Dim E_FileBuf3 As String
+        Dim Model_Request_Msg As String
         ' F0 and F7 mark the start and end of a system exclusive message.
-        E_FileBuf3 = "F0 43 70 70 30 F7"
-        Send_Long_Midi_Msg(E_FileBuf3)
+        Model_Request_Msg = "F0 43 70 70 30 F7"
+        Send_Long_Midi_Msg(Model_Request_Msg)
     End Sub
     Public Sub Close_Midi_Ports()
         CloseMidiPort()
@@ -172,9 +172,9 @@ Public Class Midi_Startup
     Private Sub Btn_Model_Request_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Model_Request.Click
         If MidiOpenIn = True And MidiOpenOut = True Then
             Btn_Midi_Ports_Rescan.Visible = False
-            Dim E_FileBuf3 As String
-            E_FileBuf3 = "F0 43 70 70 30 F7" 'Request model number
-            Send_Long_Midi_Msg(E_FileBuf3)
+            Dim Model_Request_Msg As String
+            Model_Request_Msg = "F0 43 70 70 30 F7" 'Request model number
+            Send_Long_Midi_Msg(Model_Request_Msg)
             TimeOut = 0
             Do While TimeOut < 30
                 System.Windows.Forms.Application.DoEvents()
@@ -200,7 +200,7 @@ Public Class Midi_Startup
         Close_Midi_Ports()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Midi_Ready.Click
+    Private Sub Btn_Midi_Ready_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Midi_Ready.Click
         ' This form is hidden, not closed. Closing it would run FormClosed, and that ends the
         ' program.
         frmMain.Show()
@@ -275,7 +275,7 @@ Public Class Midi_Startup
         End
     End Sub
 
-    Private Sub Btn_Echo_Midi_Click_1(sender As Object, e As EventArgs) Handles Btn_Echo_Midi.Click
+    Private Sub Btn_Echo_Midi_Click(sender As Object, e As EventArgs) Handles Btn_Echo_Midi.Click
         ' echo_on_off only ever takes 0 or 1 here. Any value other than 0 switches echo off on the
         ' next click.
         If echo_on_off = 0 Then
@@ -312,9 +312,9 @@ Public Class Midi_Startup
         SetMidiDevice() ' Locate Electone Midi ports
         If MidiOpenIn = True And MidiOpenOut = True Then
             Btn_Midi_Ports_Rescan.Visible = False
-            Dim E_FileBuf3 As String
-            E_FileBuf3 = "F0 43 70 70 30 F7" 'Request model number
-            Send_Long_Midi_Msg(E_FileBuf3)
+            Dim Model_Request_Msg As String
+            Model_Request_Msg = "F0 43 70 70 30 F7" 'Request model number
+            Send_Long_Midi_Msg(Model_Request_Msg)
             TimeOut = 0
             Do While TimeOut < 30
                 System.Windows.Forms.Application.DoEvents()

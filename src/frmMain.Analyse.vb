@@ -5,7 +5,7 @@ Partial Class frmMain
     ''' <summary>
     ''' Runs the whole analysis inside the click. A second click while it runs arrives through
     ''' DoEvents, takes the Else branch and sets the button back to NavajoWhite. The running loop
-    ''' sees that colour at its next byte and leaves through Label23.
+    ''' sees that colour at its next byte and leaves through End_Analysis.
     ''' </summary>
     Private Sub Btn_Event_Analyse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Event_Analyse.Click
         Dim End_Of_SysEx As Integer
@@ -19,7 +19,7 @@ Partial Class frmMain
         Dim Addr_1 As Byte
         Dim Note As String = " not known "
         Dim s As String
-        Dim NOote As Integer
+        Dim Note_Number As Integer
         Dim function_Txt As String
         Dim button_pressed As String
         Dim control_Txt As String = ""
@@ -75,13 +75,13 @@ Partial Class frmMain
             'find and read file
             '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
             CommonDialog1Open.Filter = "Event file|*.EVT|Event Analysed|*.EVA|FIL file|*.FIL|All Files|*.*"
-            ' An empty name means no file was chosen; Label23 then puts the buttons back.
+            ' An empty name means no file was chosen; End_Analysis then puts the buttons back.
             evt_file = FileNameToOpen()
             If evt_file = "" Then
                 '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
                 ' no file loaded
                 '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-                GoTo Label23
+                GoTo End_Analysis
             Else
                 '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
                 ' file loaded so get just filename and ext
@@ -109,7 +109,7 @@ Partial Class frmMain
                 '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
             End If
         Else
-            ' Only Close Midi is re-enabled here; the other buttons are re-enabled at Label23.
+            ' Only Close Midi is re-enabled here; the other buttons are re-enabled at End_Analysis.
             Btn_Event_Analyse.BackColor = Color.NavajoWhite
             Btn_Event_Analyse.Text = "Analyse Event"
 
@@ -123,7 +123,7 @@ Partial Class frmMain
         ReDim Note_Array_On(0)
 
         Try
-            ClipboardSetText("Filename " & evt_file & vbCrLf & "File length = " & Me.DataArray.Length & vbCrLf)
+            Add_Analyse_Line("Filename " & evt_file & vbCrLf & "File length = " & Me.DataArray.Length & vbCrLf)
             ProgressBar_Event.Enabled = True
             ProgressBar_Event.Maximum = Me.DataArray.Length
             Lbl_EVT_Length.Text = Me.DataArray.Length - 1
@@ -145,10 +145,10 @@ Partial Class frmMain
             '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
             For m = End_Of_SysEx To Me.DataArray.Length - 1
                 ' The stop test is made once per message, so the message in hand finishes first.
-                ' Leaving through Label23 skips the summary, the note pairing and the save prompt.
+                ' Leaving through End_Analysis skips the summary, the note pairing and the save prompt.
                 If Btn_Event_Analyse.BackColor = Color.NavajoWhite Then
                     m = Me.DataArray.Length - 1
-                    GoTo Label23
+                    GoTo End_Analysis
                 End If
                 ' Pause is a busy wait; DoEvents keeps the form responsive so pause and stop can
                 ' still be clicked.
@@ -188,8 +188,8 @@ Partial Class frmMain
                             Case 143 ' &H8F
                                 Note = " Control "
                         End Select
-                        NOote = Me.DataArray(m + 1)
-                        s = Get_Music_Note(NOote)
+                        Note_Number = Me.DataArray(m + 1)
+                        s = Get_Music_Note(Note_Number)
 
                         Note_Off_Count = Note_Off_Count + 1
                         ' Using the current Length as the new upper bound grows the array by one,
@@ -198,7 +198,7 @@ Partial Class frmMain
                         ReDim Preserve Note_Array_Off(Note_Array_Off.Length + 0)
                         Note_Array_Off(Note_Off_Count) = s
                         function_Txt = " Note Off        " & Note_Off_Count
-                        ClipboardSetText(text_data & Note & s & function_Txt)
+                        Add_Analyse_Line(text_data & Note & s & function_Txt)
                         ' Together with the For loop's own step this moves past the whole
                         ' three-byte message, so the next step starts on the byte after the
                         ' velocity.
@@ -225,8 +225,8 @@ Partial Class frmMain
                                 text_data = (Hex(&H90).PadLeft(2, "0")) & (Hex(Me.DataArray(m + 1)).PadLeft(2, "0")) & (Hex(Me.DataArray(m + 2)).PadLeft(2, "0"))
                         End Select
                         Play_Midi_Data_yes_no(text_data)
-                        NOote = Me.DataArray(m + 1)
-                        s = Get_Music_Note(NOote)
+                        Note_Number = Me.DataArray(m + 1)
+                        s = Get_Music_Note(Note_Number)
                         ' Under the MIDI standard a velocity of 0 is a note off, so it is counted
                         ' with the offs, not the ons.
                         Select Case Me.DataArray(m + 2)
@@ -244,7 +244,7 @@ Partial Class frmMain
                                 ' top value 127 shows 99%; 100% is never shown.
                                 function_Txt = " Volume = " & Int((Me.DataArray(m + 2) / 128) * 100) & "%    " & Note_On_Count
                         End Select
-                        ClipboardSetText(text_data & Note & s & function_Txt)
+                        Add_Analyse_Line(text_data & Note & s & function_Txt)
                         m = m + 2
                     Case 176 ' &HB0
                         text_data = (Hex(Me.DataArray(m)).PadLeft(2, "0")) & (Hex(Me.DataArray(m + 1)).PadLeft(2, "0")) & (Hex(Me.DataArray(m + 2)).PadLeft(2, "0"))
@@ -294,7 +294,7 @@ Partial Class frmMain
                         End Select
                         Play_Midi_Data_yes_no(text_data)
                         m = m + 2
-                        ClipboardSetText(text_data & Note & control_Txt & sustain_Txt)
+                        Add_Analyse_Line(text_data & Note & control_Txt & sustain_Txt)
                     Case 192 ' &HC0
                         ' Program change carries one data byte, so only two bytes are replayed.
                         text_data = (Hex(Me.DataArray(m)).PadLeft(2, "0")) & (Hex(Me.DataArray(m + 1)).PadLeft(2, "0"))
@@ -493,7 +493,7 @@ Partial Class frmMain
                         ' indicator follows that byte for every channel. Values 0 to 15 light
                         ' memories 1 to 16, and any higher value lights none.
                         m = m + 1
-                        ClipboardSetText(text_data & Note & memory_Txt)
+                        Add_Analyse_Line(text_data & Note & memory_Txt)
                         ' Hex gives no leading zero, hence PadLeft; 10 becomes "0A".
                         Select Case Hex(Me.DataArray(m)).PadLeft(2, "0")
                             Case "00"
@@ -557,7 +557,7 @@ Partial Class frmMain
                         Play_Midi_Data_yes_no(text_data)
                         ' m now points at the pressure byte used for the percentage.
                         m = m + 1
-                        ClipboardSetText(text_data & Note & " After Touch at " & Int((Me.DataArray(m) / 128) * 100) & "%")
+                        Add_Analyse_Line(text_data & Note & " After Touch at " & Int((Me.DataArray(m) / 128) * 100) & "%")
                     Case 224 ' &HE0
 
                         ' E3 is passed over without log or replay, and m is not moved, so its
@@ -585,7 +585,7 @@ Partial Class frmMain
                             ' After the step m points at the third byte, so the percentage comes
                             ' from the most significant seven bits only; E0 00 40 shows 50%.
                             m = m + 2
-                            ClipboardSetText(text_data & Note & " Pitch Blender at " & Int((Me.DataArray(m) / 128) * 100) & "%")
+                            Add_Analyse_Line(text_data & Note & " Pitch Blender at " & Int((Me.DataArray(m) / 128) * 100) & "%")
                         End If
 
                     Case Else '                           ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -692,7 +692,7 @@ Partial Class frmMain
                         End If
                         ' Length - 2 drops the CrLf appended after the last window.
                         button_pressed = Mid(text_data_get_button, 1, text_data_get_button.Length - 2) & " " & button_pressed
-                        ClipboardSetText(button_pressed)
+                        Add_Analyse_Line(button_pressed)
                     ' An F1 after the start point, or any F2, ends the analysis; moving m to the
                     ' last index makes this the final pass.
                     Case &HF1
@@ -735,7 +735,7 @@ Partial Class frmMain
                             End While
                         End If
                         Play_Midi_Data_yes_no("F8")
-                        ClipboardSetText("F8  Clock  ")
+                        Add_Analyse_Line("F8  Clock  ")
                     Case &HFA ' 250 ' FA 00 00  rythm start
                         text_data = (Hex(Me.DataArray(m)).PadLeft(2, "0")) & (Hex(Me.DataArray(m + 1)).PadLeft(2, "0")) & (Hex(Me.DataArray(m + 2)).PadLeft(2, "0"))
                         ' Only the exact bytes FA 00 00 are replayed, and they skip two bytes. Any
@@ -743,7 +743,7 @@ Partial Class frmMain
                         ' Start line.
                         If text_data = "FA0000" Then
                             Play_Midi_Data_yes_no(text_data)
-                            ClipboardSetText(text_data & " Rythm Start ")
+                            Add_Analyse_Line(text_data & " Rythm Start ")
                             If m < Me.DataArray.Length - 1 Then m = m + 2
                         Else
                             If m < Me.DataArray.Length - 1 Then m = m + 1
@@ -755,7 +755,7 @@ Partial Class frmMain
                         ' Same rule as FA, for FC 00 00.
                         If text_data = "FC0000" Then
                             Play_Midi_Data_yes_no(text_data)
-                            ClipboardSetText(text_data & " Rythm Stop ")
+                            Add_Analyse_Line(text_data & " Rythm Stop ")
                             If m < Me.DataArray.Length - 1 Then m = m + 2
                         Else
                             If m < Me.DataArray.Length - 1 Then m = m + 1
@@ -770,7 +770,7 @@ Partial Class frmMain
                         ' FF and the byte after it are logged as a reset but not sent.
                         m = m + 1
                         Txt_Long_Midi_Msgs.Text = Txt_Long_Midi_Msgs.Text & " Reset" & vbCrLf
-                        ClipboardSetText(" Reset Sent")
+                        Add_Analyse_Line(" Reset Sent")
                 End Select
 
                 '####################                            ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -790,8 +790,8 @@ Partial Class frmMain
             MsgBox(" Error in Event Analyse Sub " & vbCrLf & ex.Message)
         End Try
         ' Reached after a normal end or after an error caught above, but not after a stop or a
-        ' cancelled open, which jump past it to Label23.
-        ClipboardSetText(vbCrLf & " Notes turned On = " & Note_On_Count & " Notes turned off = " & Note_Off_Count & vbCrLf)
+        ' cancelled open, which jump past it to End_Analysis.
+        Add_Analyse_Line(vbCrLf & " Notes turned On = " & Note_On_Count & " Notes turned off = " & Note_Off_Count & vbCrLf)
         '                        ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
         ' additional not playing part
         ' +++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -801,22 +801,22 @@ Partial Class frmMain
             ' off recorded before position n is never matched. With ons p then q and offs q then
             ' p, p is logged as on 0001, off 0002 and q stays unpaired.
             If Note_On_Count = Note_Off_Count Then
-                For NOote = 1 To Note_Array_Off.Length - 1
-                    For note_Off As Integer = NOote To Note_Array_Off.Length - 1
-                        If Note_Array_On(NOote) = Note_Array_Off(note_Off) Then
+                For Note_Number = 1 To Note_Array_Off.Length - 1
+                    For note_Off As Integer = Note_Number To Note_Array_Off.Length - 1
+                        If Note_Array_On(Note_Number) = Note_Array_Off(note_Off) Then
 
                             ' count_4 pads to four digits, so 7 shows as 0007.
-                            ClipboardSetText(" Note " & Note_Array_On(NOote) & " on " & NOote.ToString(count_4) & ", off " & note_Off.ToString(count_4))
+                            Add_Analyse_Line(" Note " & Note_Array_On(Note_Number) & " on " & Note_Number.ToString(count_4) & ", off " & note_Off.ToString(count_4))
                             note_Off = Note_Array_Off.Length - 1
                         End If
                     Next note_Off
-                Next NOote
+                Next Note_Number
             Else
-                ClipboardSetText(" Note count on and off differ " & vbCrLf)
+                Add_Analyse_Line(" Note count on and off differ " & vbCrLf)
             End If
             Dim Answer As Integer
             Answer = MessageBox.Show("Do you want to save the analysed data?", "Save to file", MessageBoxButtons.YesNo)
-            ' Exit Try continues at Label23, so answering No still resets the buttons.
+            ' Exit Try continues at End_Analysis, so answering No still resets the buttons.
             If Answer = vbNo Then Exit Try
 
             Dim file_Name_and_folder_To_save As String = ""
@@ -853,7 +853,7 @@ Partial Class frmMain
         Catch ex As Exception
             MsgBox(" Error in Analyse Event Sub " & vbCrLf & " Possible a corupt file" & vbCrLf & " or no EOF data" & vbCrLf & ex.Message)
         End Try
-Label23:
+End_Analysis:
         ' Reached on every exit: cancelled open, stop, No to saving, or after saving. All notes
         ' are cut and every button is put back.
         All_Notes_Off()

@@ -17,9 +17,9 @@ Partial Class frmMain
 
 
     ''' <summary>
-    ''' Appends one line to Analyse_Array. The system clipboard is not touched here.
+    ''' Appends one line to Analyse_Array.
     ''' </summary>
-    Public Sub ClipboardSetText(ByVal [text] As String)
+    Public Sub Add_Analyse_Line(ByVal [text] As String)
 
         ' A count of zero starts a fresh one-element array and drops whatever Analyse_Array held.
         ' Setting AryTextNumber back to 0 is therefore what clears the collected lines.

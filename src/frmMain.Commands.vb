@@ -415,7 +415,7 @@ Partial Friend Class frmMain
 
         Get_Bulk_dump_Rec_Cmd_Str = RecArray(i)
     End Function
-    Private Sub Btn_Clear_TextBox_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles Btn_Clear_Short_Msgs.Click
+    Private Sub Btn_Clear_Short_Msgs_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles Btn_Clear_Short_Msgs.Click
         ' Clear CC Cmds
         Txt_Short_Midi_Msgs.Clear()
     End Sub

@@ -21,29 +21,29 @@ Partial Friend Class frmMain
         Dim dialog As New System.Windows.Forms.SaveFileDialog
 
         ' Seventeen rows: sixteen of sixteen hex pairs and a closing row of two.
-        Dim strRegistration(16) As String
-        strRegistration(0) = "fe 00 00 ff ff 00 00 43 4f 4d 2d 45 53 45 51 20"
-        strRegistration(1) = "20 20 20 20 20 20 20 80 00 20 00 d9 00 00 00 73"
-        strRegistration(2) = "ee 01 00 01 7f 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(3) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(4) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(5) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(6) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(7) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(8) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(9) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(10) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(11) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(12) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(13) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(14) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(15) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-        strRegistration(16) = "f1 00"
+        Dim EVT_Header(16) As String
+        EVT_Header(0) = "fe 00 00 ff ff 00 00 43 4f 4d 2d 45 53 45 51 20"
+        EVT_Header(1) = "20 20 20 20 20 20 20 80 00 20 00 d9 00 00 00 73"
+        EVT_Header(2) = "ee 01 00 01 7f 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(3) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(4) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(5) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(6) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(7) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(8) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(9) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(10) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(11) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(12) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(13) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(14) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(15) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+        EVT_Header(16) = "f1 00"
 
         Dim Recorded() As Byte = EVT_Array.Clone()
         Data_out = ""
         For x = 0 To 16
-            Data_out = Data_out & hexListToString(strRegistration(x))
+            Data_out = Data_out & hexListToString(EVT_Header(x))
         Next
 
         ' Grow the buffer and shift its bytes up by the header length, working from the top down

@@ -18,7 +18,7 @@ Partial Class frmMain
     ''' act as state flags: NavajoWhite is idle, Salmon is armed or off, and DarkOrange means Repeat
     ''' or Next was pressed. Click handlers that run during the DoEvents calls change these colours.
     ''' </summary>
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_FMP_List_Play.Click
+    Private Sub Btn_FMP_List_Play_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_FMP_List_Play.Click
         '******************************************************************************
         ' File Playlist  
         '******************************************************************************

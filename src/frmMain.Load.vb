@@ -126,7 +126,7 @@ Partial Friend Class frmMain
         End Set
     End Property
 
-    Private Sub cmdOpenMidi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btn_Send_Raw_Midi.Click
+    Private Sub Btn_Send_Raw_Midi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btn_Send_Raw_Midi.Click
         Dim FileName As String
         ' The button colour works as a toggle: NavajoWhite means idle and Salmon means busy. A
         ' click while busy only resets the colour.

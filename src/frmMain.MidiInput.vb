@@ -565,12 +565,12 @@ Partial Friend Class frmMain
     End Sub
 
 
-    Private Sub Check4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Analyse_Fast.CheckedChanged
+    Private Sub CheckBox_Analyse_Fast_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Analyse_Fast.CheckedChanged
         If CheckBox_Analyse_Fast.Checked = False Then TrackMidi = False Else TrackMidi = True
 
     End Sub
 
-    Private Sub CheckBox_Watch_Short_Msgs_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Pass_Sysex.CheckedChanged
+    Private Sub CheckBox_Pass_Sysex_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Pass_Sysex.CheckedChanged
         If CheckBox_Pass_Sysex.Checked = False Then PassSysex = False Else PassSysex = True
 
     End Sub

@@ -5,26 +5,26 @@ Partial Friend Class frmMain
         Dim msg, Hex_Bytes As String
         Dim Tempo_NN As Short
         Dim Tempo_MM As Byte
-        Dim Temp1 As Integer
+        Dim Tempo_Value As Integer
 
         ' Inverts the scroll bar so the top position gives the largest tempo value, e.g. Min 20,
         ' Max 300, Value 20 gives 300.
-        Temp1 = VScrollBar_Tempo.Minimum + VScrollBar_Tempo.Maximum - VScrollBar_Tempo.Value
-        MTC = 100.0 / Temp1 '100ms available for each increment
-        Lbl_Tempo.Text = Temp1
-        ' Same as Temp1 * 64, so the low byte can only be 0, 64, 128 or 192.
-        Temp1 = Temp1 * 256 / 4
+        Tempo_Value = VScrollBar_Tempo.Minimum + VScrollBar_Tempo.Maximum - VScrollBar_Tempo.Value
+        MTC = 100.0 / Tempo_Value '100ms available for each increment
+        Lbl_Tempo.Text = Tempo_Value
+        ' Same as Tempo_Value * 64, so the low byte can only be 0, 64, 128 or 192.
+        Tempo_Value = Tempo_Value * 256 / 4
         ' Low byte snaps to 0, 32 or 96: 128 and 192 become 96, and 64 becomes 32 because it fails
-        ' the > 64 test. E.g. Temp1 121 gives 7744 (1E40), NN 20, MM 1E.
-        Tempo_NN = (Temp1 And 255) / 1
+        ' the > 64 test. E.g. Tempo_Value 121 gives 7744 (1E40), NN 20, MM 1E.
+        Tempo_NN = (Tempo_Value And 255) / 1
         If Tempo_NN > 96 Then Tempo_NN = 96 : GoTo 10
         If Tempo_NN > 64 Then Tempo_NN = 64 : GoTo 10
         If Tempo_NN > 32 Then Tempo_NN = 32 : GoTo 10
         If Tempo_NN > 0 Then Tempo_NN = 0 : GoTo 10
 10:
-        ' High byte of Temp1 * 64. Bits above 16 are dropped, so only Temp1 up to 1023 is sent in
-        ' full.
-        Tempo_MM = (Temp1 And 65280) / 256
+        ' High byte of Tempo_Value * 64. Bits above 16 are dropped, so only Tempo_Value up to 1023
+        ' is sent in full.
+        Tempo_MM = (Tempo_Value And 65280) / 256
         ' Both bytes are padded to two hex digits so the message keeps its fixed layout.
         Hex_Bytes = Hex(Tempo_NN).PadLeft(2, "0") + " " + Hex(Tempo_MM).PadLeft(2, "0") + " "
         msg = "F0 43 70 70 40 50 " + Hex_Bytes + "F7"

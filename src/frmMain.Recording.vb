@@ -90,7 +90,7 @@ Partial Class frmMain
         Dim Filestream As System.IO.FileStream
         Dim FileNameStr As String = ""
         Dim saveFileDialog1 As SaveFileDialog = New SaveFileDialog()
-        Dim STRG(16) As String
+        Dim EVT_Header(16) As String
         Dim hexStr As String = ""
         Dim c, Start As Integer
 
@@ -183,30 +183,30 @@ Partial Class frmMain
                 Record_File_Name += "EVT"
             End If
 
-            STRG(0) = "fe 00 00 ff ff 00 00 43 4f 4d 2d 45 53 45 51 20"
-            STRG(1) = "20 20 20 20 20 20 20 80 00 20 00 d9 00 00 00 73"
-            STRG(2) = "ee 01 00 01 7f 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(3) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(4) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(5) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(6) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(7) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(8) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(9) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(10) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(11) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(12) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(13) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(14) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(15) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
-            STRG(16) = "f1 00"
+            EVT_Header(0) = "fe 00 00 ff ff 00 00 43 4f 4d 2d 45 53 45 51 20"
+            EVT_Header(1) = "20 20 20 20 20 20 20 80 00 20 00 d9 00 00 00 73"
+            EVT_Header(2) = "ee 01 00 01 7f 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(3) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(4) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(5) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(6) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(7) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(8) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(9) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(10) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(11) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(12) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(13) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(14) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(15) = "00 00 00 00 00 00 00 00 00 00 00 00 00 00 00 00"
+            EVT_Header(16) = "f1 00"
 
 
             Try
                 hexStr = ""
                 For cc As Integer = 0 To 16          'Convert each line of the header into its bytes
 
-                    hexStr = hexStr + (MidiInOut.hexListToString(STRG(cc)))
+                    hexStr = hexStr + (MidiInOut.hexListToString(EVT_Header(cc)))
                 Next
 
                 ' New length is old length + header length - 1, so the single spare slot from New
@@ -272,7 +272,7 @@ Partial Class frmMain
         Dim Filestream As System.IO.FileStream
         Dim FileNameStr As String = ""
         Dim saveFileDialog1 As SaveFileDialog = New SaveFileDialog()
-        Dim STRG(16) As String
+        Dim EVT_Header(16) As String
         Dim hexStr As String = ""
 
         If Btn_Save_Midi_In.BackColor = Color.NavajoWhite Then
@@ -335,7 +335,7 @@ Partial Class frmMain
     End Sub
 
 
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Send_Input_Str.Click
+    Private Sub Btn_Send_Input_Str_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Send_Input_Str.Click
         'This opens an input dialog and asks to enter a MIDI String
         'Once OK is clicked, it changes to the label to read the new string and exits the module.
         'only if Cancel is clicked, does it exit the module.
