@@ -6,13 +6,13 @@ Module MidiInOut
 
     '**************************************************
     'IN variables:
-    Public InMsg(30000) As UInt32
+    Public InMsg(MAXMSG) As UInt32
     ''' <summary>
     ''' Sized for indices 0 to MAXMSG, the range InCount covers before wrapping. InVector is indexed
     ''' the same way.
     ''' </summary>
-    Public InParam1(30000) As Integer
-    Public InParam2(30000) As Integer
+    Public InParam1(MAXMSG) As Integer
+    Public InParam2(MAXMSG) As Integer
     ''' <summary>
     ''' SyxStart is the offset of a sysex message in SyxString, SyxLength is its byte count, and
     ''' HdrCount is the header slot it came from.
@@ -22,7 +22,7 @@ Module MidiInOut
         Dim SyxLength As Integer
         Dim HdrCount As Integer
     End Structure
-    Public InVector(30000) As SYXCOUNTERS
+    Public InVector(MAXMSG) As SYXCOUNTERS
 
     ''' <summary>
     ''' SyxData is the managed copy of one header's bytes. MyHdr is set to the slot index once the
@@ -49,15 +49,15 @@ Module MidiInOut
     End Structure
 
     ''' <summary>
-    ''' Pack 1 with a 32-character ByValTStr and ANSI marshaling matches the A entry points used
-    ''' below. MAXPNAMELEN is the same 32.
+    ''' Pack 1 with a MAXPNAMELEN-character ByValTStr and ANSI marshaling matches the A entry points
+    ''' used below.
     ''' </summary>
     <StructLayout(LayoutKind.Sequential, Pack:=1)> _
     Public Structure MIDIINCAPS
         Dim wMid As UShort
         Dim wPid As UShort
         Dim vDriverVersion As UInteger
-        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> _
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=MAXPNAMELEN)> _
         Dim szPname As String
         Dim dwSupport As UInteger
     End Structure
@@ -67,7 +67,7 @@ Module MidiInOut
         Dim wMid As UShort
         Dim wPid As UShort
         Dim vDriverVersion As UInteger
-        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> _
+        <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=MAXPNAMELEN)> _
         Dim szPname As String
         Dim wTechnology As UShort
         Dim wVoices As UShort
@@ -90,9 +90,9 @@ Module MidiInOut
     Public Const MHDR_INQUEUE As Integer = &H4
     Public Const MHDR_PREPARED As Integer = &H2
     ''' <summary>
-    ''' Equals 7, the three header state bits combined.
+    ''' The three header state bits combined.
     ''' </summary>
-    Public Const MHDR_VALID As Integer = &H1 + &H2 + &H4
+    Public Const MHDR_VALID As Integer = MHDR_DONE + MHDR_PREPARED + MHDR_INQUEUE
     Public Const MMSYSERR_NOERROR As Integer = 0
     Public Const MIDIERR_STILLPLAYING As Integer = 65
     Public Const CALLBACK_FUNCTION As Integer = &H30000

@@ -53,8 +53,8 @@ Public Class Midi_Startup
 
         ' Detect the windows version and assign appropriate size to MIDI variables
         ' Detect whether running on NT or Win95 and change buffer size accordingly
-        SYXSIZE = 138
-        NUMHDRS = 199
+        SYXSIZE = SYXSIZE95
+        NUMHDRS = NUMHDRS95
         ' SYXSIZE sets the size of each header buffer, and everything below is sized from it. It
         ' must be decided before the ReDims and before any port opens.
         Select Case System.Environment.OSVersion.Platform
@@ -68,8 +68,8 @@ Public Class Midi_Startup
                 End If
             Case Else
                 Me.Text = "Yamaha Electone HSx Midi - by Alex Keys  using Microsoft Visual Basic.....'Email - alex(at)keys.example'.......Operating System is Windows 95/98)"
-                SYXSIZE = 138
-                NUMHDRS = 199
+                SYXSIZE = SYXSIZE95
+                NUMHDRS = NUMHDRS95
         End Select
         ''''''''''''''''''''''''''''''''
         ' Initialise MIDI headers Run only ONCE as application loads,
@@ -92,7 +92,7 @@ Public Class Midi_Startup
         ''''''''''''''''''''''''''''''''
         ' Registration Block
         ''''''''''''''''''''''''''''''''
-        ReDim SyxString(61000 + SYXSIZE)
+        ReDim SyxString(MAXSYX + SYXSIZE)
 
         ''''''''''''''''''''''''''''''''
         ' Initialise MIDI device

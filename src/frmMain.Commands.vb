@@ -517,10 +517,10 @@ Partial Friend Class frmMain
         End Try
     End Sub
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
-        Dim Z As Integer
-        Z = MessageBox.Show("Want to close?", "Closing Application", MessageBoxButtons.YesNo)
-        ' 7 is the numeric value of DialogResult.No, so answering No cancels the exit.
-        If Z = 7 Then Exit Sub
+        Dim Answer As Integer
+        Answer = MessageBox.Show("Want to close?", "Closing Application", MessageBoxButtons.YesNo)
+        ' Answering No cancels the exit.
+        If Answer = DialogResult.No Then Exit Sub
         Btn_Playlist.BackColor = Color.NavajoWhite
         Btn_Play_EVT_File.BackColor = Color.NavajoWhite
         Btn_Load_R00_and_Event.BackColor = Color.NavajoWhite

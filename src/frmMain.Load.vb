@@ -69,8 +69,8 @@ Partial Friend Class frmMain
         Me.Top = CInt((System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height) / 2)
         Dim OS_Type As Integer
         OS_Type = CInt(Environment.OSVersion.Platform) 'WIN_NT_XP = 2 , WIN_98_95 = 1 , WIN_32S = 0
-        MidiInOut.SYXSIZE = 138 'default for WIN_95
-        MidiInOut.NUMHDRS = 199 'default for WIN_95
+        MidiInOut.SYXSIZE = SYXSIZE95 'default for WIN_95
+        MidiInOut.NUMHDRS = NUMHDRS95 'default for WIN_95
         If OS_Type = 2 Then     'WIN_NT_XP
             Me.Text = "Yamaha Electone HSx Midi - by Pat Doe  using Microsoft Visual Basic......'Email - pat(at)doe.example'......OS is XP/Vista)"
             MidiInOut.SYXSIZE = 512           'setup improved buffer for WIN_NT_XP
@@ -81,8 +81,8 @@ Partial Friend Class frmMain
             End If
         Else
             Me.Text = "Yamaha Electone HSx Midi - by Pat Doe  using Microsoft Visual Basic.....'Email - pat(at)doe.example'.......OS is Win 95/98)"
-            MidiInOut.SYXSIZE = 138
-            MidiInOut.NUMHDRS = 199
+            MidiInOut.SYXSIZE = SYXSIZE95
+            MidiInOut.NUMHDRS = NUMHDRS95
         End If
 
         ListBox_Playlist.Location = New Point(15, 41)

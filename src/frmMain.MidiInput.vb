@@ -325,7 +325,7 @@ Partial Friend Class frmMain
             LastCount = LastCount + 1
             ' Slots run 0 to 30000. The index has already moved on, so the short-message checks
             ' below read the slot after the one whose sysex was decoded above.
-            If LastCount = 30001 Then LastCount = 0
+            If LastCount = MAXMSG + 1 Then LastCount = 0
             '**********
 
             '**8[0]80 key [1]velocity NoteOFF
@@ -350,7 +350,7 @@ Partial Friend Class frmMain
             '  F-Reset
             '**FF-Meta Event
 
-            If InMsg(LastCount) = 963 Then
+            If InMsg(LastCount) = MM_MIM_DATA Then
 
                 Dim ModIn As Integer
 
@@ -404,7 +404,7 @@ Partial Friend Class frmMain
 
             '********SYSTEM MESSAGE HANDLER
 
-            If InMsg(LastCount) = 964 Then
+            If InMsg(LastCount) = MM_MIM_LONGDATA Then
                 If ErrFlag > 0 Then
                     Txt_Short_Midi_Msgs.Text = Txt_Short_Midi_Msgs.Text & "Errflag: " & Str(ErrFlag) & ControlChars.CrLf
                 End If
@@ -416,9 +416,9 @@ Partial Friend Class frmMain
 
                 NoteNumber = (InParam1(LastCount) And &HFFL)
 
-                ' This section runs for every message other than 964, including those already
-                ' handled in the 963 block. Only status bytes A0 and up pass, so note off and note
-                ' on (80 to 9F) are never handled here.
+                ' This section runs for every message other than MM_MIM_LONGDATA, including those
+                ' already handled in the MM_MIM_DATA block. Only status bytes A0 and up pass, so note
+                ' off and note on (80 to 9F) are never handled here.
                 If NoteNumber > &H9F Then
 
                     ' The mask keeps the second and fourth bytes; when the fourth is zero this is

@@ -73,10 +73,10 @@ Partial Friend Class frmMain
                     Next
                 End If
                 LastCount = LastCount + 1
-                If LastCount = 30001 Then
+                If LastCount = MAXMSG + 1 Then
                     LastCount = 0
                 End If
-                If InMsg(LastCount) = 963 Then
+                If InMsg(LastCount) = MM_MIM_DATA Then
                     Dim temp As Integer
                     temp = InParam1(LastCount)
                     ' Timing clock (F8) is skipped here and stored by the check below as a single
@@ -101,9 +101,9 @@ Partial Friend Class frmMain
                         Trace.WriteLine(" InParam1: " & Hex(temp.ToString).PadLeft(2, "0"))
                     End If
                 End If
-                ' 964 marks a received System Exclusive message. ErrFlag above zero reports a
-                ' buffer overrun.
-                If InMsg(LastCount) = 964 Then 'Check for System Exclusive received
+                ' MM_MIM_LONGDATA marks a received System Exclusive message. ErrFlag above zero
+                ' reports a buffer overrun.
+                If InMsg(LastCount) = MM_MIM_LONGDATA Then 'Check for System Exclusive received
                     If ErrFlag > 0 Then
                         Txt_Short_Midi_Msgs.Text = Txt_Short_Midi_Msgs.Text & "Errflag: " & Str(ErrFlag) & vbCrLf
                     End If 'If there was a buffer overrun show it and continue

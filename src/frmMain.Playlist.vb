@@ -166,8 +166,8 @@ Fileload:   For i = 0 To ListBox_Playlist.Items.Count - 1
                         Next
                         Lbl_FileName_Loaded.Text = Strings.Left(FileNameArray(TempArrayFileNames), DotPosition - 1)
 
-                        ' Any value but 7 (DialogResult.No) lets the load go ahead. Starting at 3
-                        ' means "go ahead" when no prompt is shown.
+                        ' Any value but DialogResult.No lets the load go ahead. Starting at 3 means
+                        ' "go ahead" when no prompt is shown.
                         flag1 = 3
                         ' Byte 3 of the registration file selects the organ model checked against
                         ' the connected one. After one Yes, HX_Reg_Warning stops further prompts
@@ -178,53 +178,53 @@ Fileload:   For i = 0 To ListBox_Playlist.Items.Count - 1
                                 If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HS4" And HX_Reg_Warning = 0 Then
                                     flag1 = MessageBox.Show(" This file is for the Yamaha Electone HS4 -" &
                 vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
-                                    ' Exit Select keeps flag1 at 7, so the check after the Select
-                                    ' skips this file.
-                                    If flag1 = 7 Then : Exit Select : End If
+                                    ' Exit Select keeps flag1 at DialogResult.No, so the check after
+                                    ' the Select skips this file.
+                                    If flag1 = DialogResult.No Then : Exit Select : End If
                                     HX_Reg_Warning = 1
                                 Else : Exit Select : End If
                             Case 22
                                 If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HS5" And HX_Reg_Warning = 0 Then
                                     flag1 = MessageBox.Show(" This file is for the Yamaha Electone HS5 -" &
                 vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
-                                    If flag1 = 7 Then : Exit Select : End If
+                                    If flag1 = DialogResult.No Then : Exit Select : End If
                                     HX_Reg_Warning = 1
                                 Else : Exit Select : End If
                             Case 23
                                 If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HS6" And HX_Reg_Warning = 0 Then
                                     flag1 = MessageBox.Show(" This file is for the Yamaha Electone HS6 -" &
                 vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
-                                    If flag1 = 7 Then : Exit Select : End If
+                                    If flag1 = DialogResult.No Then : Exit Select : End If
                                     HX_Reg_Warning = 1
                                 Else : Exit Select : End If
                             Case 24
                                 If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HS7" And HX_Reg_Warning = 0 Then
                                     flag1 = MessageBox.Show(" This file is for the Yamaha Electone HS7 -" &
                 vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
-                                    If flag1 = 7 Then : Exit Select : End If
+                                    If flag1 = DialogResult.No Then : Exit Select : End If
                                     HX_Reg_Warning = 1
                                 Else : Exit Select : End If
                             Case 25
                                 If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HS8" And HX_Reg_Warning = 0 Then
                                     flag1 = MessageBox.Show(" This file is for the Yamaha Electone HS8 -" &
                 vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
-                                    If flag1 = 7 Then : Exit Select : End If
+                                    If flag1 = DialogResult.No Then : Exit Select : End If
                                     HX_Reg_Warning = 1
                                 Else : Exit Select : End If
                             Case 11
                                 If Midi_Startup.Lbl_Electone_Model.Text <> "Yamaha Electone HX1" And HX_Reg_Warning = 0 Then
                                     flag1 = MessageBox.Show(" This file is for the Yamaha Electone HX-1 -" &
                 vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
-                                    If flag1 = 7 Then : Exit Select : End If
+                                    If flag1 = DialogResult.No Then : Exit Select : End If
                                     HX_Reg_Warning = 1
                                 Else : Exit Select : End If
                             Case Else
                                 Lbl_Prompts.Visible = False
                                 flag1 = MessageBox.Show(" Not sure what organ this file is for -" &
                             vbCr & "You you want to load the registration anyway?", "Load Registration", MessageBoxButtons.YesNo)
-                                If flag1 = 7 Then : Exit Select : End If
+                                If flag1 = DialogResult.No Then : Exit Select : End If
                         End Select
-                        If flag1 = 7 Then : GoTo Next_file : End If
+                        If flag1 = DialogResult.No Then : GoTo Next_file : End If
 
                         '   Load R00 file and then clear registration memory
                         Try
