@@ -369,15 +369,11 @@ Module MidiInOut
         ' goes back to calling branch. 11/06/2005
         Dim hdr As MIDIHDR
         Dim myptr As IntPtr
-        Dim obj As Object
 
         myptr = ptrhdr
-        obj = Marshal.PtrToStructure(myptr, GetType(MIDIHDR))
-        hdr = CType(obj, MIDIHDR)
-        Dim hdataset As Integer
-        hdataset = hdr.dwBytesRecorded
+        hdr = CType(Marshal.PtrToStructure(myptr, GetType(MIDIHDR)), MIDIHDR)
         'Don't use handle to move data, actual data is moved
-        Marshal.Copy(hdr.lpData, mHdrData(hdr.dwUser).SyxData, 0, hdataset)
+        Marshal.Copy(hdr.lpData, mHdrData(hdr.dwUser).SyxData, 0, hdr.dwBytesRecorded)
         Return (hdr.dwUser)
 
     End Function
@@ -519,18 +515,15 @@ Module MidiInOut
 
         If hMidiOut = 0 Then Exit Sub
 
-        Dim mybyte1 As Integer, mybyte2 As Integer, mybyte3 As Integer, mystatus As Integer, y As Integer
+        Dim mybyte2 As Integer, mybyte3 As Integer, mystatus As Integer, y As Integer
         Dim myMsg As Integer
-        Dim ss As Integer
-        Dim mystring As String
 
-        mystring = MidiString
-        mystatus = Val("&H" & Mid(mystring, 1, 2)) 'get event type and channel
-        mybyte2 = Val("&H" & Mid(mystring, 3, 2)) 'notes
-        If Len(mystring) = 4 Then
+        mystatus = Val("&H" & Mid(MidiString, 1, 2)) 'get event type and channel
+        mybyte2 = Val("&H" & Mid(MidiString, 3, 2)) 'notes
+        If Len(MidiString) = 4 Then
             mybyte3 = 0
         Else        '5-byte msg
-            mybyte3 = Val("&H" & Mid(mystring, 5, 2)) 'velocity
+            mybyte3 = Val("&H" & Mid(MidiString, 5, 2)) 'velocity
         End If
         myMsg = CInt(packdword(0, mybyte3, mybyte2, mystatus))
         y = midiOutShortMsg(hMidiOut, myMsg)

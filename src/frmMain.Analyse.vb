@@ -159,7 +159,7 @@ Partial Class frmMain
                 i = Me.DataArray(m)
                 ' Splits the offset into three bytes for the long message log. For m = &H12345,
                 ' Addr_3 = &H01, Addr_2 = &H23 and Addr_1 = &H45. Only the low 24 bits are shown.
-                Addr_1 = (m And &HFF&) / (&H1L)
+                Addr_1 = m And &HFF&
                 Addr_2 = (m And &HFF00&) / (&H100L)
                 Addr_3 = (m And &HFF0000) / (&H10000)
                 Note = ""
@@ -659,7 +659,6 @@ Partial Class frmMain
                                 End If
                             Next j
 
-                            text_data = text_data
                             text_data_get_button = text_data_get_button & vbCrLf
                         Next k
                         '             ++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++

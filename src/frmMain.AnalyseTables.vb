@@ -432,7 +432,6 @@ Partial Class frmMain
     Function Get_Music_Note(ByRef n As Integer) As String
 
         Dim strNote(127) As String
-        Dim strHex As String = ""
 
         ' Names use flats only and are padded to five characters, so every result has the same
         ' width. The lowest octave is written as -1, so note 0 is "C-1  ".
@@ -575,8 +574,6 @@ Partial Class frmMain
         strNote(126) = "Gb9  "
         strNote(127) = "G9   "
 
-        strHex = strNote(n)
-
-        Return strHex
+        Return strNote(n)
     End Function
 End Class

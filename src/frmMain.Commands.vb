@@ -545,7 +545,6 @@ Partial Friend Class frmMain
     ''' </summary>
     Private Sub Btn_Save_Registration_File_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles Btn_Save_R00_All_Ram.Click
 
-        Dim SaveToFiL As String = ""
         Dim FileStreamSave As FileStream
         Dim FileNm As String = ""
         Dim SaveFileDialog1 As New SaveFileDialog

@@ -201,7 +201,6 @@ Partial Friend Class frmMain
 
     Private Sub Btn_Save_CSP_RSP_File_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Save_CSP_RSP_File.Click
 
-        Dim FileNameToSave As String = ""
         Dim FileStream As System.IO.FileStream
         Dim UserPlayerSelectionCommandString As String
         Dim FileToSaveName As String = ""
@@ -281,7 +280,6 @@ Partial Friend Class frmMain
 
     Private Sub Btn_Save_FMP_File_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Save_FMP_File.Click
 
-        Dim FileNameToSave As String = ""
         Dim FileStream As System.IO.FileStream
         Dim UserPlayerSelectionCommandString As String
         Dim FileToSaveName As String = ""
@@ -682,7 +680,7 @@ Partial Friend Class frmMain
         HexValue = Hex(IntValue).PadLeft(2, "0"c) & " "
         ' The percentage is based on 127, the top of a 7-bit MIDI data value, and truncated: 100
         ' shows 78, and 127 shows 100.
-        Lbl_Master_Volume.Text = Int(CStr((IntValue * 100) / 127))
+        Lbl_Master_Volume.Text = Int((IntValue * 100) / 127)
 
         MsgString = "F0 43 70 70 40 4F " & HexValue & "F7"
         Send_Long_Midi_Msg(MsgString)
@@ -699,7 +697,7 @@ Partial Friend Class frmMain
         ' PadLeft keeps single-digit hex as two characters, so 5 is sent as "05" rather than "5".
         HexValue = Hex(IntValue).PadLeft(2, "0"c)
 
-        Lbl_Expression_Pedal.Text = Int(CStr((IntValue * 100) / 127))
+        Lbl_Expression_Pedal.Text = Int((IntValue * 100) / 127)
 
         ' BF 0B is a MIDI control change on channel 16 for controller 11, Expression.
         MsgString = "BF 0B " & HexValue

@@ -219,7 +219,7 @@ Reset_Nbr_Hits:
 
                 ' Split the current index into three bytes for the log address; index 70000
                 ' (&H011170) gives 01, 11 and 70.
-                byt_Lower_Mid = (((Cnt_a) And &HFF&) / 1)
+                byt_Lower_Mid = Cnt_a And &HFF&
                 byt_Upper_Mid = (((Cnt_a) And &HFF00&) / 256)
                 byt_MSB = (((Cnt_a) And &HFF0000) / 65536)
                 ' Dispatch on the high nibble so any channel matches. The counter skips the data

@@ -466,11 +466,11 @@ ReLoad_Music:
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The default handler for the link is tried first. If Process.Start fails, the link is
         ' passed to iexplore.exe instead.
-        Dim goURL As New ProcessStartInfo("http://www.organ-tools.example/hs8/index.html")
+        Dim goURL As String = "http://www.organ-tools.example/hs8/index.html"
         Try
-            Open_With_Desktop(goURL.FileName)
+            Open_With_Desktop(goURL)
         Catch ex As Exception
-            Process.Start("iexplore.exe", goURL.FileName)
+            Process.Start("iexplore.exe", goURL)
         End Try
 
     End Sub
@@ -517,14 +517,10 @@ Next_Note:
                 MidiInOut.Sleep(5)
             Next
             All_Notes_Off()
-            i = Convert.ToInt32(Note)
-            i += 1
-            Note = Convert.ToByte(i)
+            Note += 1
             ' Note 97 is never sent, so each sweep covers 97 notes.
             If Note < 97 Then GoTo Next_Note
-            i = Convert.ToInt32(Channel)
-            i += 1
-            Channel = Convert.ToByte(i)
+            Channel += 1
             If Channel >= 17 Then
                 Exit Do
             End If
@@ -596,16 +592,12 @@ Next_Cmd:
             Next
             All_Notes_Off()
 
-            i = Convert.ToInt32(Note)
-            i += 1
-            Note = Convert.ToByte(i)
+            Note += 1
             If Note < 97 Then GoTo Next_Cmd
 
-            i = Convert.ToInt32(Cmd)
-            i += 1
-            Cmd = Convert.ToByte(i)
+            Cmd += 1
             ' The loop ends when Cmd reaches 255, so &HFF is never sent. An increment past 255
-            ' cannot happen, so Convert.ToByte cannot overflow.
+            ' cannot happen, so the increment cannot overflow.
             If Cmd >= 255 Then
                 Exit Do
             End If
@@ -659,9 +651,7 @@ Next_Cmd_for_Drum:
             Next
             All_Notes_Off()
 
-            i = Convert.ToInt32(Note)
-            i += 1
-            Note = Convert.ToByte(i)
+            Note += 1
 
             If Note < 97 Then GoTo Next_Cmd_for_Drum
             ' The sweep runs once; only the stop button or reaching note 97 ends it.
@@ -726,10 +716,8 @@ Next_Cmd_for_Drum:
             ' channel 1.
             MidiInOut.MidiSendShort("904800")
 
-            i = Convert.ToInt32(Channel)
-            i += 1
             ' Allow Midi to send to Channel 0, but not Master Midi Channel Ctrls Channels>0
-            Channel = Convert.ToByte(i)
+            Channel += 1
             ' The loop stops once Channel reaches 15, so the value 15 is never used.
             If Channel >= 15 Then
                 Exit Do

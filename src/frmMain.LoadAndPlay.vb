@@ -273,7 +273,7 @@ Load_and_Play:
                 ByteIn = DataArray(IndexStart)
                 ' These split the position into its three low bytes. For example, &H012345 gives
                 ' 45, 23 and 01. The masked values divide exactly, so CByte does no rounding.
-                Byte_0 = CByte((IndexStart And &HFF) / 1)
+                Byte_0 = CByte(IndexStart And &HFF)
                 Byte_1 = CByte((IndexStart And &HFF00) / &H100)
                 Byte_2 = CByte((IndexStart And &HFF0000) / &H10000)
                 ' The high nibble is the channel message type and the low nibble is the channel.

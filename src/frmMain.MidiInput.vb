@@ -177,8 +177,8 @@ Partial Friend Class frmMain
     ''' &amp;H35 gives nib1 5 and nib2 3.
     ''' </summary>
     Sub SplitByte(ByVal OneByte As Byte, ByRef nib1 As Byte, ByRef nib2 As Short)
-        Dim lowbitmask As Byte = CByte(&HF)
-        Dim divide As Byte = CByte(&H10)
+        Dim lowbitmask As Byte = &HF
+        Dim divide As Byte = &H10
         '-----extract low nibble
         nib1 = OneByte And lowbitmask
         '-----extract high nibble
@@ -279,7 +279,7 @@ Partial Friend Class frmMain
                         Lbl_EVT_Msg_Bytes.Text = CStr(EVT_Array.Length)
                     End If
 
-                    MsgStr = MsgStr & CStr(Hex(SyxString(sx_pos))) & " "
+                    MsgStr = MsgStr & Hex(SyxString(sx_pos)) & " "
                     Lbl_Data_Msg_Size.Text = CStr(RegistrationArray.Length)
                 Next
 

@@ -16,7 +16,7 @@ Partial Friend Class frmMain
         Tempo_Value = Tempo_Value * 256 / 4
         ' Low byte snaps to 0, 32 or 96: 128 and 192 become 96, and 64 becomes 32 because it fails
         ' the > 64 test. E.g. Tempo_Value 121 gives 7744 (1E40), NN 20, MM 1E.
-        Tempo_NN = (Tempo_Value And 255) / 1
+        Tempo_NN = Tempo_Value And 255
         If Tempo_NN > 96 Then Tempo_NN = 96 : GoTo 10
         If Tempo_NN > 64 Then Tempo_NN = 64 : GoTo 10
         If Tempo_NN > 32 Then Tempo_NN = 32 : GoTo 10
@@ -37,15 +37,11 @@ Partial Friend Class frmMain
 
 
     Private Sub Timer_Midi_Record_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer_Midi_Record.Tick
-        Dim Param1 As Integer
-        Dim fstax, fstbx, fstcx As Short
-        Dim TX3 As String = ""
 
         If LastCount = InCount Then
             Exit Sub
         Else 'Do this below Process all message until last count = count
             Dim old_EVT_Array As Integer
-            Dim Reg_Length As Integer = RegistrationArray.Length
             old_EVT_Array = EVT_Array.Length
 
             ' Drains the input ring buffer from LastCount up to InCount. Indices run 0 to 30000
@@ -82,9 +78,6 @@ Partial Friend Class frmMain
                     ' Timing clock (F8) is skipped here and stored by the check below as a single
                     ' byte, not as three.
                     If temp <> 248 Then
-                        fstbx = InParam1(LastCount) And 255
-                        fstcx = (InParam1(LastCount) And 65280) / 256
-                        Dim fstdx As Byte = (InParam1(LastCount) And 16711680) / 65536
                         ' Grows the array by three bytes, or to exactly three if it holds only the
                         ' empty placeholder.
                         If EVT_Array.Length = 1 Then
@@ -94,11 +87,11 @@ Partial Friend Class frmMain
                         End If
                         ' Stores the short message lowest byte first: status, then data 1, then
                         ' data 2.
-                        EVT_Array(EVT_Array.Length - 3) = (temp And 255) / 1
+                        EVT_Array(EVT_Array.Length - 3) = temp And 255
                         EVT_Array(EVT_Array.Length - 2) = (temp And 65280) / 256
                         EVT_Array(EVT_Array.Length - 1) = (temp And 16711680) / 65536
                         Lbl_EVT_Msg_Bytes.Text = EVT_Array.Length
-                        Trace.WriteLine(" InParam1: " & Hex(temp.ToString).PadLeft(2, "0"))
+                        Trace.WriteLine(" InParam1: " & Hex(temp).PadLeft(2, "0"))
                     End If
                 End If
                 ' MM_MIM_LONGDATA marks a received System Exclusive message. ErrFlag above zero
@@ -108,7 +101,6 @@ Partial Friend Class frmMain
                         Txt_Short_Midi_Msgs.Text = Txt_Short_Midi_Msgs.Text & "Errflag: " & Str(ErrFlag) & vbCrLf
                     End If 'If there was a buffer overrun show it and continue
                 Else
-                    fstax = InParam1(LastCount) And 255
                     If Hex(InParam1(LastCount)) = "F8" Then
                         ReDim Preserve EVT_Array(EVT_Array.Length)
                         EVT_Array(EVT_Array.Length - 1) = InParam1(LastCount)
@@ -217,7 +209,7 @@ Partial Friend Class frmMain
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' Maps the click position to a bar value, e.g. X 100 on a 400 pixel bar with Maximum
             ' 1000 gives 250.
-            ProgressBar_Event.Value = Int(CInt((e.X / ProgressBar_Event.Size.Width) * (ProgressBar_Event.Maximum)))
+            ProgressBar_Event.Value = CInt((e.X / ProgressBar_Event.Size.Width) * (ProgressBar_Event.Maximum))
             LBL_Progress_Bar.Text = ProgressBar_Event.Value
             ' Marks that the user moved the position. Nothing in this class clears it.
             Progress_Bar_Reposition = 1

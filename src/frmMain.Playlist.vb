@@ -11,13 +11,13 @@ Partial Class frmMain
     ''' </summary>
     Private Sub Btn_Playlist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Playlist.Click
         '   Repeatedly Loads files in Listbox
-        Dim InsSection, i, j, k As Integer
-        Dim MidiFileName, RightFileName, LeftFileName, FileExtension As String
+        Dim InsSection, i, j As Integer
+        Dim RightFileName, LeftFileName As String
         Dim LeftFileExtension, RightFileExtension As String
-        Dim StartLookingPointer, InsSectionCount, LocalDataCount As Integer
-        Dim flag1, NamesLength As Integer
+        Dim StartLookingPointer, LocalDataCount As Integer
+        Dim flag1 As Integer
         Dim Local_Event_Byte As Byte
-        Dim EventData, EventData0, EventData1, EventData2 As Byte
+        Dim EventData0, EventData1, EventData2 As Byte
         Dim SysexEndPointer, DotPosition As Integer
         Dim LocalTimeOut As Integer
         Dim HX_Reg_Warning As Integer = 0
@@ -317,7 +317,7 @@ The_Big_Event_or_Loop_Focus:
                                 ' offset &H12345 (74565) gives EventData2 = &H01, EventData1 =
                                 ' &H23 and EventData0 = &H45. Only six hex digits are shown, so
                                 ' offsets above &HFFFFFF wrap.
-                                EventData0 = ((LocalDataCount And &HFF) / 1)  ' Mask out all but lower byte and divide to position
+                                EventData0 = LocalDataCount And &HFF  ' Mask out all but lower byte
                                 EventData1 = ((LocalDataCount And &HFF00) / 256)     ' Mask out all but the next higher byte and divide to position
                                 EventData2 = ((LocalDataCount And &HFF0000) / 65536)   ' Mask out all but the next higher byte and divide to position
                                 '   Send Events Data CSP section

@@ -23,7 +23,6 @@ Partial Class frmMain
 
     Private Sub Btn_Save_REG_Data_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Save_Reg_data.Click
 
-        Dim SharedString As String = ""
         Dim HexString As String
         Dim Filestream As System.IO.FileStream
         Dim FileNameStr As String = ""
@@ -85,7 +84,6 @@ Partial Class frmMain
 
 
     Private Sub Btn_Record_Realtime_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Record_Realtime.Click
-        Dim SharedString As String = ""
         Dim HexString As String
         Dim Filestream As System.IO.FileStream
         Dim FileNameStr As String = ""
@@ -268,12 +266,9 @@ Partial Class frmMain
 
     Private Sub Btn_Save_Midi_In_Click(sender As System.Object, e As System.EventArgs) Handles Btn_Save_Midi_In.Click
 
-        Dim SharedString As String = ""
         Dim Filestream As System.IO.FileStream
         Dim FileNameStr As String = ""
         Dim saveFileDialog1 As SaveFileDialog = New SaveFileDialog()
-        Dim EVT_Header(16) As String
-        Dim hexStr As String = ""
 
         If Btn_Save_Midi_In.BackColor = Color.NavajoWhite Then
             Btn_Save_Midi_In.BackColor = Color.LightGreen
