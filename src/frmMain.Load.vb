@@ -68,10 +68,10 @@ Partial Friend Class frmMain
         Me.Left = CInt((System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - Me.Width) / 2)
         Me.Top = CInt((System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height) / 2)
         Dim OS_Type As Integer
-        OS_Type = CInt(Environment.OSVersion.Platform) 'WIN_NT_XP = 2 , WIN_98_95 = 1 , WIN_32S = 0
+        OS_Type = Environment.OSVersion.Platform 'WIN_NT_XP = 2 , WIN_98_95 = 1 , WIN_32S = 0
         MidiInOut.SYXSIZE = SYXSIZE95 'default for WIN_95
         MidiInOut.NUMHDRS = NUMHDRS95 'default for WIN_95
-        If OS_Type = 2 Then     'WIN_NT_XP
+        If OS_Type = PlatformID.Win32NT Then     'WIN_NT_XP
             Me.Text = "Yamaha Electone HSx Midi - by Pat Doe  using Microsoft Visual Basic......'Email - pat(at)doe.example'......OS is XP/Vista)"
             MidiInOut.SYXSIZE = 512           'setup improved buffer for WIN_NT_XP
             MidiInOut.NUMHDRS = 2
