@@ -14,7 +14,7 @@ Partial Class frmMain
 
 
 
-    ' ############### Load .R00 and Play .EVE ################################
+    ' ############### Load .R00 and Play .EVT ################################
     Private Sub Btn_Load_R00_and_Event_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Load_R00_and_Event.Click
 
 
@@ -49,7 +49,7 @@ Partial Class frmMain
                     vbNewLine & "And try again")
             GoTo Exit_Load_and_Play
         End If
-        ' ############### Load .R00 and Play .EVE ################################
+        ' ############### Load .R00 and Play .EVT ################################
         If Btn_Load_R00_and_Event.BackColor = Color.NavajoWhite Then
             Btn_Load_R00_and_Event.BackColor = Color.Salmon
             Btn_Repeat.BackColor = Color.Salmon
@@ -516,7 +516,7 @@ Exit_Load_and_Play:
         Btn_Record_Realtime.Enabled = True
         Btn_Load_REG_Data.Enabled = True
     End Sub
-    ' ############### Load .R00 and Play .EVE ################################
+    ' ############### Load .R00 and Play .EVT ################################
 
 
 End Class
