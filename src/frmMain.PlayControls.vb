@@ -73,11 +73,11 @@ Partial Friend Class frmMain
                     LastCount = 0
                 End If
                 If InMsg(LastCount) = MM_MIM_DATA Then
-                    Dim temp As Integer
-                    temp = InParam1(LastCount)
+                    Dim Short_Msg As Integer
+                    Short_Msg = InParam1(LastCount)
                     ' Timing clock (F8) is skipped here and stored by the check below as a single
                     ' byte, not as three.
-                    If temp <> 248 Then
+                    If Short_Msg <> 248 Then
                         ' Grows the array by three bytes, or to exactly three if it holds only the
                         ' empty placeholder.
                         If EVT_Array.Length = 1 Then
@@ -87,11 +87,11 @@ Partial Friend Class frmMain
                         End If
                         ' Stores the short message lowest byte first: status, then data 1, then
                         ' data 2.
-                        EVT_Array(EVT_Array.Length - 3) = temp And 255
-                        EVT_Array(EVT_Array.Length - 2) = (temp And 65280) / 256
-                        EVT_Array(EVT_Array.Length - 1) = (temp And 16711680) / 65536
+                        EVT_Array(EVT_Array.Length - 3) = Short_Msg And 255
+                        EVT_Array(EVT_Array.Length - 2) = (Short_Msg And 65280) / 256
+                        EVT_Array(EVT_Array.Length - 1) = (Short_Msg And 16711680) / 65536
                         Lbl_EVT_Msg_Bytes.Text = EVT_Array.Length
-                        Trace.WriteLine(" InParam1: " & Hex(temp).PadLeft(2, "0"))
+                        Trace.WriteLine(" InParam1: " & Hex(Short_Msg).PadLeft(2, "0"))
                     End If
                 End If
                 ' MM_MIM_LONGDATA marks a received System Exclusive message. ErrFlag above zero

@@ -347,8 +347,8 @@ Partial Class frmMain
 
 
     Private Sub Btn_HS8_to_Send_Request_Click(sender As System.Object, e As System.EventArgs) Handles Btn_HS8_to_Send_Request.Click
-        Dim SharedString As String = Lbl_Send_This_Cmd.Text
-        Send_Long_Midi_Msg(SharedString)
+        Dim Cmd_String As String = Lbl_Send_This_Cmd.Text
+        Send_Long_Midi_Msg(Cmd_String)
     End Sub
 
 
@@ -381,11 +381,11 @@ Partial Class frmMain
         Midi_Startup.Lbl_F8_Counter.Text = F8_Count
 
         'print the tempo on screen
-        Dim tmp1 As Integer = F8_Count * 60 / 24  'the F8_count x 60 (seconds per minute) / 24 (pulses per quarter note)
+        Dim Tempo_BPM As Integer = F8_Count * 60 / 24  'the F8_count x 60 (seconds per minute) / 24 (pulses per quarter note)
 
         ' This reads as beats per minute only if the timer ticks once a second. E.g. 48 pulses
         ' gives 48 x 60 / 24 = 120. The division yields a Double that is rounded into the Integer.
-        Lbl_Tempo.Text = tmp1.ToString
+        Lbl_Tempo.Text = Tempo_BPM.ToString
 
         ' Counting restarts from zero, so each tick shows only the pulses since the previous tick.
         F8_Count = 0
